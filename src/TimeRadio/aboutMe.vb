@@ -1,0 +1,7 @@
+Namespace TimeRadio
+Public Class aboutMe
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+End Class
+End Namespace

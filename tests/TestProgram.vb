@@ -1,0 +1,103 @@
+' Test helper: starts the program as its Sub Main does, on a UI thread of its own, with its
+' settings in a folder of the test run, and reaches the window's controls the way clicks do.
+Imports System.Reflection
+Imports System.Threading
+Imports TimeAndOpenBroweser
+
+Public Module TestProgram
+    Public ReadOnly Home As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeradio-test-" & Process.GetCurrentProcess().Id.ToString())
+    Private ReadOnly Gate As New Object()
+    Private ReadOnly Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>The main window, started once per test run through Program.Main.</summary>
+    Public Function Frame() As mainFrame
+        SyncLock Gate
+            If GetField(GetType(mainFrame), "instance") Is Nothing Then
+                IO.Directory.CreateDirectory(Home)
+                Environment.SetEnvironmentVariable("HOME", Home)
+                Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", IO.Path.Combine(Home, "machine"))
+                Dim ui As New Thread(AddressOf Program.Main)
+                ui.IsBackground = True
+                ui.SetApartmentState(ApartmentState.STA)
+                ui.Start()
+                WaitFor(Function() GetField(GetType(mainFrame), "instance") IsNot Nothing AndAlso mainFrame.getInstance.Visible)
+            End If
+        End SyncLock
+        Return mainFrame.getInstance
+    End Function
+
+    Public Function GetField(ByVal owner As Object, ByVal name As String) As Object
+        Dim t As Type = If(TypeOf owner Is Type, DirectCast(owner, Type), owner.GetType())
+        Return t.GetField(name, Flags).GetValue(If(TypeOf owner Is Type, Nothing, owner))
+    End Function
+
+    Public Sub SetField(ByVal owner As Object, ByVal name As String, ByVal value As Object)
+        owner.GetType().GetField(name, Flags).SetValue(owner, value)
+    End Sub
+
+    Public Function CallPrivate(ByVal owner As Object, ByVal name As String, ByVal ParamArray args As Object()) As Object
+        Return owner.GetType().GetMethod(name, Flags).Invoke(owner, args)
+    End Function
+
+    ''' <summary>Runs the action on the window's UI thread.</summary>
+    Public Sub OnUI(ByVal action As Action)
+        Frame().Invoke(action)
+    End Sub
+
+    Public Function OnUI(Of T)(ByVal f As Func(Of T)) As T
+        Return DirectCast(Frame().Invoke(f), T)
+    End Function
+
+    ''' <summary>Clicks the main window's control or menu item of that field name.</summary>
+    Public Sub Click(ByVal name As String)
+        OnUI(Sub() GetField(Frame(), name).PerformClick())
+    End Sub
+
+    Public Function Text(ByVal name As String) As String
+        Return OnUI(Function() CStr(GetField(Frame(), name).Text))
+    End Function
+
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20)
+        Dim until As Date = Date.Now.AddSeconds(seconds)
+        Do Until condition()
+            If Date.Now > until Then Throw New TimeoutException("condition not met")
+            Thread.Sleep(50)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Starts the action on the UI thread, waits for the modal window it opens, and hands that
+    ''' window to answer, which reads it and closes it.
+    ''' </summary>
+    Public Sub WithDialog(ByVal action As Action, ByVal answer As Action(Of Form))
+        Dim before As Form() = OnUI(Function() Application.OpenForms.Cast(Of Form)().ToArray())
+        Dim result As IAsyncResult = Frame().BeginInvoke(action)
+        Dim dialog As Form = Nothing
+        WaitFor(Function()
+                    dialog = OnUI(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso Not before.Contains(f)))
+                    Return dialog IsNot Nothing
+                End Function)
+        OnUI(Sub() answer(dialog))
+        Frame().EndInvoke(result)
+    End Sub
+
+    ''' <summary>The message a message box shows, with its title.</summary>
+    Public Function MessageOf(ByVal box As Form) As String
+        Dim texts As New List(Of String) From {box.Text}
+        For Each f As FieldInfo In box.GetType().GetFields(Flags)
+            If f.FieldType Is GetType(String) Then texts.Add(CStr(f.GetValue(box)))
+        Next
+        Return String.Join(vbLf, texts)
+    End Function
+
+    ''' <summary>Clicks the button of that text in a dialog.</summary>
+    Public Sub Press(ByVal box As Form, ByVal buttonText As String)
+        For Each c As Control In box.Controls
+            If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = buttonText Then
+                DirectCast(c, Button).PerformClick()
+                Return
+            End If
+        Next
+        Throw New ArgumentException("no button " & buttonText & " in " & MessageOf(box))
+    End Sub
+End Module
