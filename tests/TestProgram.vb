@@ -6,6 +6,8 @@ Imports TimeAndOpenBroweser
 
 Public Module TestProgram
     Public ReadOnly Home As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeradio-test-" & Process.GetCurrentProcess().Id.ToString())
+    ''' <summary>The folder the web stand-in serves as http://HOST/PATH.</summary>
+    Public ReadOnly Web As String = IO.Path.Combine(Home, "web")
     Private ReadOnly Gate As New Object()
     Private ReadOnly Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
@@ -16,19 +18,38 @@ Public Module TestProgram
                 IO.Directory.CreateDirectory(Home)
                 Environment.SetEnvironmentVariable("HOME", Home)
                 Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", IO.Path.Combine(Home, "machine"))
+                Dim server As New WebServer(Web, 0)
+                server.Start()
+                Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & server.Port.ToString())
                 Dim ui As New Thread(AddressOf Program.Main)
                 ui.IsBackground = True
                 ui.SetApartmentState(ApartmentState.STA)
                 ui.Start()
                 WaitFor(Function() GetField(GetType(mainFrame), "instance") IsNot Nothing AndAlso mainFrame.getInstance.Visible)
+                mainFrame.getInstance.Invoke(New Action(Sub() Return))
             End If
         End SyncLock
         Return mainFrame.getInstance
     End Function
 
+    ''' <summary>Puts a page at http://HOST/PATH of the web stand-in; Nothing takes it away.</summary>
+    Public Sub Serve(ByVal url As String, ByVal page As String, Optional ByVal encoding As String = "utf-8")
+        Dim target As New Uri(url)
+        Dim file As String = IO.Path.Combine(Web, target.Host, target.AbsolutePath.TrimStart("/"c))
+        If target.AbsolutePath = "/" Then file = IO.Path.Combine(file, "index.html")
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
+        If page Is Nothing Then
+            IO.File.Delete(file)
+        Else
+            IO.File.WriteAllText(file, page, System.Text.Encoding.GetEncoding(encoding))
+        End If
+    End Sub
+
     Public Function GetField(ByVal owner As Object, ByVal name As String) As Object
         Dim t As Type = If(TypeOf owner Is Type, DirectCast(owner, Type), owner.GetType())
-        Return t.GetField(name, Flags).GetValue(If(TypeOf owner Is Type, Nothing, owner))
+        Dim target As Object = If(TypeOf owner Is Type, Nothing, owner)
+        If t.GetField(name, Flags) Is Nothing Then Return t.GetProperty(name, Flags).GetValue(target)
+        Return t.GetField(name, Flags).GetValue(target)
     End Function
 
     Public Sub SetField(ByVal owner As Object, ByVal name As String, ByVal value As Object)
@@ -50,7 +71,7 @@ Public Module TestProgram
 
     ''' <summary>Clicks the main window's control or menu item of that field name.</summary>
     Public Sub Click(ByVal name As String)
-        OnUI(Sub() GetField(Frame(), name).PerformClick())
+        OnUI(Sub() CallPrivate(GetField(Frame(), name), "OnClick", EventArgs.Empty))
     End Sub
 
     Public Function Text(ByVal name As String) As String

@@ -821,7 +821,7 @@ Namespace TimeAndOpenBroweser
         End Sub
 
         Private Sub menuExit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-            Application.Exit()
+            Me.Close()
         End Sub
 
         Private Sub searchPlaying_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -855,7 +855,7 @@ Namespace TimeAndOpenBroweser
         End Sub
 
         Private Sub 關閉ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-            Application.Exit()
+            Me.Close()
         End Sub
 
         Private Sub 搜尋正在播放的歌曲ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

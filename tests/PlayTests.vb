@@ -1,0 +1,91 @@
+Imports TimeAndOpenBroweser
+
+Public Class PlayTests
+    Private ReadOnly frame As mainFrame = TestProgram.Frame()
+
+    Private Function Player() As AxWMPLib.AxWindowsMediaPlayer
+        Return frame.axWindowsMediaPlayer1
+    End Function
+
+    Private Sub Choose(ByVal station As String)
+        OnUI(Sub()
+                 Dim box As ComboBox = GetField(frame, "comboBox1")
+                 box.SelectedItem = station
+                 CallPrivate(frame, "comboBox1_SelectionChangeCommitted", box, EventArgs.Empty)
+             End Sub)
+    End Sub
+
+    Private Sub StopPlaying()
+        If OnUI(Function() CBool(GetField(frame, "isPlayMode"))) Then Click("buttonControl")
+    End Sub
+
+    <Fact>
+    Public Sub PlayButtonPlaysTheStationAndPausesIt()
+        StopPlaying()
+        Choose("(可更新)ICRT")
+        Click("buttonControl")
+        Assert.Equal("mms://bcr.media.hinet.net/RA000038", Player().URL)
+        Assert.Equal(WMPLib.WMPPlayState.wmppsPlaying, Player().playState)
+        WaitFor(Function() Text("WMPstatsLabel") Like "##:##")
+        Click("buttonControl")
+        Assert.Equal(WMPLib.WMPPlayState.wmppsStopped, Player().playState)
+        Assert.Equal("暫停中...", Text("nowShow"))
+        WaitFor(Function() Text("WMPstatsLabel") = "已停止")
+    End Sub
+
+    <Fact>
+    Public Sub StationWithoutParserShowsPlayingAndGoesIntoHistory()
+        StopPlaying()
+        Click("playMenuBtn")
+        Choose("PTTRadio")
+        Assert.Equal("http://cast.ptt.cc:8000/yes", Player().URL)
+        Assert.Equal("播放中", Text("nowShow"))
+        Assert.Equal({"PTTRadio", ""}, frame.getSongInfo())
+        Assert.EndsWith(" PTTRadio", WebProgram.toolManager.getInstance.getHistoryPlay().Split({vbCrLf}, StringSplitOptions.None)(0))
+        Click("pauseMenuBtn")
+    End Sub
+
+    <Fact>
+    Public Sub NowPlayingSongShowsInLabelHistoryAndTipWindowThatHides()
+        StopPlaying()
+        Serve("http://www.kiss.com.tw/", "<div>現在播放<span>：<a href=""/a"">周杰倫</a> - <a href=""/s"">晴天</a></span></div><div>即將播放：<span>x</span></div>")
+        Click("windowMenuItem")
+        Dim tip As tipForm = tipForm.getInstance
+        Try
+            Choose("(可更新)KISSRADIO")
+            Click("buttonControl")
+            Assert.Equal("擷取歌曲資訊中", Text("nowShow"))
+            WaitFor(Function() Text("nowShow") = "周杰倫 - 晴天")
+            Assert.EndsWith(" 周杰倫-晴天", WebProgram.toolManager.getInstance.getHistoryPlay().Split({vbCrLf}, StringSplitOptions.None)(0))
+            Assert.Equal("周杰倫-晴天", OnUI(Function() CType(GetField(frame, "notifyIcon1"), NotifyIcon).Text))
+            WaitFor(Function() OnUI(Function() tip.Visible))
+            Assert.Contains("周杰倫 晴天", OnUI(Function() CStr(GetField(tip, "tipLabel").Text)))
+            WaitFor(Function() Not OnUI(Function() tip.Visible), 10)
+        Finally
+            Click("balloonMenuItem")
+            StopPlaying()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SongTipMenusStayInStep()
+        Click("songTip1")
+        Assert.False(OnUI(Function() CBool(GetField(frame, "songTip").Checked)))
+        Click("songTip")
+        Assert.True(OnUI(Function() CBool(GetField(frame, "songTip1").Checked)))
+    End Sub
+
+    <Fact>
+    Public Sub VolumeFollowsTrackBarWheelAndMute()
+        OnUI(Sub() CType(GetField(frame, "trackBarVolume"), TrackBar).Value = 40)
+        Assert.Equal(40, Player().settings.volume)
+        OnUI(Sub() CallPrivate(frame, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 10, 10, 120)))
+        Assert.Equal(41, Player().settings.volume)
+        Click("mutePictureBox")
+        Assert.Equal(0, Player().settings.volume)
+        Assert.True(OnUI(Function() CBool(GetField(frame, "menuMute").Checked)))
+        Click("menuMute")
+        Assert.Equal(41, Player().settings.volume)
+        Assert.False(OnUI(Function() CBool(GetField(frame, "menuMute").Checked)))
+    End Sub
+End Class
