@@ -8,6 +8,8 @@ Public Module TestProgram
     Public ReadOnly Home As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeradio-test-" & Process.GetCurrentProcess().Id.ToString())
     ''' <summary>The folder the web stand-in serves as http://HOST/PATH.</summary>
     Public ReadOnly Web As String = IO.Path.Combine(Home, "web")
+    ''' <summary>The file the test's own IExplore.exe, first on PATH, writes each URL to.</summary>
+    Public ReadOnly Browsed As String = IO.Path.Combine(Home, "browsed.txt")
     Private ReadOnly Gate As New Object()
     Private ReadOnly Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
@@ -18,6 +20,11 @@ Public Module TestProgram
                 IO.Directory.CreateDirectory(Home)
                 Environment.SetEnvironmentVariable("HOME", Home)
                 Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", IO.Path.Combine(Home, "machine"))
+                Dim bin As String = IO.Path.Combine(Home, "bin")
+                IO.Directory.CreateDirectory(bin)
+                IO.File.WriteAllText(IO.Path.Combine(bin, "IExplore.exe"), "#!/bin/sh" & vbLf & "echo ""$*"" >> '" & Browsed & "'" & vbLf)
+                Process.Start("chmod", "+x " & IO.Path.Combine(bin, "IExplore.exe")).WaitForExit()
+                Environment.SetEnvironmentVariable("PATH", bin & IO.Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
                 Dim server As New WebServer(Web, 0)
                 server.Start()
                 Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & server.Port.ToString())
@@ -58,6 +65,14 @@ Public Module TestProgram
 
     Public Function CallPrivate(ByVal owner As Object, ByVal name As String, ByVal ParamArray args As Object()) As Object
         Return owner.GetType().GetMethod(name, Flags).Invoke(owner, args)
+    End Function
+
+    ''' <summary>The URL the browser is opened with while the action runs.</summary>
+    Public Function BrowserUrl(ByVal action As Action) As String
+        IO.File.Delete(Browsed)
+        action()
+        WaitFor(Function() IO.File.Exists(Browsed) AndAlso IO.File.ReadAllText(Browsed).EndsWith(vbLf))
+        Return IO.File.ReadAllText(Browsed).TrimEnd()
     End Function
 
     ''' <summary>Runs the action on the window's UI thread.</summary>
