@@ -5,7 +5,11 @@ Imports System.Threading
 Imports TimeAndOpenBroweser
 
 Public Module TestProgram
-    Public ReadOnly Home As String = IO.Path.Combine(IO.Path.GetTempPath(), "timeradio-test-" & Process.GetCurrentProcess().Id.ToString())
+    ''' <summary>
+    ''' The test run's HOME, where Mono keeps the user's registry: the README's test command makes
+    ''' it a new temporary folder, so no test touches a real user's settings.
+    ''' </summary>
+    Public ReadOnly Home As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
     ''' <summary>The folder the web stand-in serves as http://HOST/PATH.</summary>
     Public ReadOnly Web As String = IO.Path.Combine(Home, "web")
     ''' <summary>The file the test's own IExplore.exe, first on PATH, writes each URL to.</summary>
@@ -13,18 +17,21 @@ Public Module TestProgram
     Private ReadOnly Gate As New Object()
     Private ReadOnly Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
-    ''' <summary>The main window, started once per test run through Program.Main.</summary>
+    ''' <summary>
+    ''' The main window, started once per test run through Program.Main; its Load ends by
+    ''' registering the hotkeys, which are on by default.
+    ''' </summary>
     Public Function Frame() As mainFrame
         SyncLock Gate
             If GetField(GetType(mainFrame), "instance") Is Nothing Then
-                IO.Directory.CreateDirectory(Home)
-                Environment.SetEnvironmentVariable("HOME", Home)
+                If Not Home.StartsWith(IO.Path.GetTempPath().TrimEnd("/"c)) Then Throw New InvalidOperationException("Run the tests with HOME set to a new temporary folder, as the README says.")
                 Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", IO.Path.Combine(Home, "machine"))
                 Dim bin As String = IO.Path.Combine(Home, "bin")
                 IO.Directory.CreateDirectory(bin)
                 IO.File.WriteAllText(IO.Path.Combine(bin, "IExplore.exe"), "#!/bin/sh" & vbLf & "echo ""$*"" >> '" & Browsed & "'" & vbLf)
                 Process.Start("chmod", "+x " & IO.Path.Combine(bin, "IExplore.exe")).WaitForExit()
-                Environment.SetEnvironmentVariable("PATH", bin & IO.Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+                Dim stubs As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "path"))
+                Environment.SetEnvironmentVariable("PATH", bin & IO.Path.PathSeparator & stubs & IO.Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
                 Dim server As New WebServer(Web, 0)
                 server.Start()
                 Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & server.Port.ToString())
@@ -32,8 +39,7 @@ Public Module TestProgram
                 ui.IsBackground = True
                 ui.SetApartmentState(ApartmentState.STA)
                 ui.Start()
-                WaitFor(Function() GetField(GetType(mainFrame), "instance") IsNot Nothing AndAlso mainFrame.getInstance.Visible)
-                mainFrame.getInstance.Invoke(New Action(Sub() Return))
+                WaitFor(Function() GetField(GetType(mainFrame), "instance") IsNot Nothing AndAlso mainFrame.getInstance.key_volDown IsNot Nothing)
             End If
         End SyncLock
         Return mainFrame.getInstance
@@ -102,18 +108,21 @@ Public Module TestProgram
     End Sub
 
     ''' <summary>
-    ''' Starts the action on the UI thread, waits for the modal window it opens, and hands that
-    ''' window to answer, which reads it and closes it.
+    ''' Starts the action on the UI thread and hands each modal window it opens, in turn, to the
+    ''' next answer, which reads it and closes it; then waits for the action to end.
     ''' </summary>
-    Public Sub WithDialog(ByVal action As Action, ByVal answer As Action(Of Form))
-        Dim before As Form() = OnUI(Function() Application.OpenForms.Cast(Of Form)().ToArray())
+    Public Sub WithDialog(ByVal action As Action, ByVal ParamArray answers As Action(Of Form)())
+        Dim seen As New List(Of Form)(OnUI(Function() Application.OpenForms.Cast(Of Form)().ToArray()))
         Dim result As IAsyncResult = Frame().BeginInvoke(action)
-        Dim dialog As Form = Nothing
-        WaitFor(Function()
-                    dialog = OnUI(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso Not before.Contains(f)))
-                    Return dialog IsNot Nothing
-                End Function)
-        OnUI(Sub() answer(dialog))
+        For Each answer As Action(Of Form) In answers
+            Dim dialog As Form = Nothing
+            WaitFor(Function()
+                        dialog = OnUI(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso Not seen.Contains(f)))
+                        Return dialog IsNot Nothing
+                    End Function)
+            seen.Add(dialog)
+            OnUI(Sub() answer(dialog))
+        Next
         Frame().EndInvoke(result)
     End Sub
 

@@ -93,8 +93,10 @@ Namespace TimeAndOpenBroweser
             AddHandler tipFormTimer.Elapsed, AddressOf tipFormTimer_Elapsed
             tipFormTimer.Interval = 5000
 
-            ' FormClosed stops this thread through RequestStop and Abort.
+            ' FormClosed stops this thread through RequestStop and Abort. It is a background
+            ' thread, so a restart, which closes the window without FormClosed, ends it too.
             updateInfoThread = New Thread(AddressOf goToUpdateInfo)
+            updateInfoThread.IsBackground = True
             updateInfoThread.Start()
 
             getWMPinfoTimer.Start()
@@ -1591,7 +1593,7 @@ Namespace TimeAndOpenBroweser
 
             End If
 
-            toolMan.ExportKey("HKEY_CURRENT_USER\Software\TimeRadio\", sfd.FileName)
+            toolMan.ExportKey("HKEY_CURRENT_USER\Software\TimeRadio", sfd.FileName)
 
             MessageBox.Show("設定檔匯出完畢!")
 
