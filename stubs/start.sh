@@ -9,5 +9,5 @@ web=$(mkdir -p "${1:-web}" && cd "${1:-web}" && pwd)
 mono "$out/Stubs.exe" serve "$web" 8642 &
 server=$!
 trap 'kill $server' EXIT
-(cd "$out" && PATH="$stubs/path:$PATH" http_proxy=http://127.0.0.1:8642 mono TimeRadio.exe)
+(cd "$out" && PATH="$stubs/path:$PATH" http_proxy=http://127.0.0.1:8642 MONO_IOMAP=all mono TimeRadio.exe)
 while pgrep -f "net48/TimeRadio.exe" >/dev/null; do sleep 1; done

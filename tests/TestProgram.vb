@@ -123,6 +123,7 @@ Public Module TestProgram
             seen.Add(dialog)
             OnUI(Sub() answer(dialog))
         Next
+        If Not result.AsyncWaitHandle.WaitOne(20000) Then Throw New TimeoutException("the action still waits on a window")
         Frame().EndInvoke(result)
     End Sub
 
@@ -145,4 +146,30 @@ Public Module TestProgram
         Next
         Throw New ArgumentException("no button " & buttonText & " in " & MessageOf(box))
     End Sub
+
+    ''' <summary>An answer that types the text into an input box and presses OK.</summary>
+    Public Function Typing(ByVal text As String) As Action(Of Form)
+        Return Sub(box)
+                   box.Controls.OfType(Of TextBox)().First().Text = text
+                   Press(box, "OK")
+               End Sub
+    End Function
+
+    ''' <summary>An answer that presses the button of that text.</summary>
+    Public Function Pressing(ByVal buttonText As String) As Action(Of Form)
+        Return Sub(box) Press(box, buttonText)
+    End Function
+
+    ''' <summary>An answer that keeps the message of a box in the list and closes the box.</summary>
+    Public Function Reading(ByVal messages As List(Of String)) As Action(Of Form)
+        Return Sub(box)
+                   messages.Add(MessageOf(box))
+                   box.Close()
+               End Sub
+    End Function
+
+    ''' <summary>The open window of that title.</summary>
+    Public Function Window(ByVal title As String) As Form
+        Return OnUI(Function() Application.OpenForms.Cast(Of Form)().First(Function(f) f.Visible AndAlso f.Text = title))
+    End Function
 End Module

@@ -130,14 +130,15 @@ Namespace TimeAndOpenBroweser
         ''' One-shot timer. Its interval is never set before Start, so the first Elapsed comes after
         ''' the System.Timers.Timer default of 100 ms. The handler then disables and disposes the
         ''' timer, so the radio-list check runs once per start. Elapsed runs on a thread-pool
-        ''' thread, and the sleep holds that thread for another 5 seconds.
+        ''' thread, so the check is invoked on the UI thread, which must own the station window it
+        ''' may open; the sleep holds the pool thread for another 5 seconds.
         ''' </summary>
         Private Sub checkRadioVersionTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs)
 
             checkRadioVersionTimer.Interval = 5000
             checkRadioVersionTimer.Enabled = False
             checkRadioVersionTimer.Dispose()
-            Me.checkNewRadioSite(False)
+            Me.Invoke(New Action(Of Boolean)(AddressOf Me.checkNewRadioSite), False)
             System.Threading.Thread.Sleep(5000)
         End Sub
 
