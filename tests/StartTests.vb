@@ -4,10 +4,9 @@ Public Class StartTests
     <Fact>
     Public Sub StartListsStationsInOrderWithKissRadioSelectedAndTodaysDate()
         Dim frame As mainFrame = TestProgram.Frame()
-        Dim items As String() = OnUI(Function() CType(GetField(frame, "comboBox1"), ComboBox).Items.Cast(Of String)().ToArray())
-        Assert.Equal({"(可更新)KISSRADIO", "(可更新)ICRT", "(可更新)台北愛樂", "(可更新)網路銀河電台", "(可更新)TSFJazz", "PTTRadio"}, items.Take(6).ToArray())
-        Assert.Equal("BBCAsian-Network", items(items.Length - 1))
-        Assert.Equal("(可更新)KISSRADIO", OnUI(Function() CType(GetField(frame, "comboBox1"), ComboBox).SelectedItem.ToString()))
+        Assert.Equal({"(可更新)KISSRADIO", "(可更新)ICRT", "(可更新)台北愛樂", "(可更新)網路銀河電台", "(可更新)TSFJazz", "PTTRadio"}, StartStations.Take(6).ToArray())
+        Assert.Equal({"BBCRadio7", "BBCAsian-Network"}, StartStations.Skip(43).ToArray())
+        Assert.Equal("(可更新)KISSRADIO", StartSelected)
         Assert.Equal("TimeRadio V5.8", OnUI(Function() frame.Text))
         Assert.Equal(Date.Now.Year.ToString(), Text("textYear"))
         Assert.Equal(Date.Now.Month.ToString(), Text("textMonth"))

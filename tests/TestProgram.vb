@@ -14,6 +14,9 @@ Public Module TestProgram
     Public ReadOnly Web As String = IO.Path.Combine(Home, "web")
     ''' <summary>The file the test's own IExplore.exe, first on PATH, writes each URL to.</summary>
     Public ReadOnly Browsed As String = IO.Path.Combine(Home, "browsed.txt")
+    ''' <summary>The station box as the start left it, before any test acted.</summary>
+    Public StartStations As String()
+    Public StartSelected As String
     Private ReadOnly Gate As New Object()
     Private ReadOnly Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
@@ -40,6 +43,8 @@ Public Module TestProgram
                 ui.SetApartmentState(ApartmentState.STA)
                 ui.Start()
                 WaitFor(Function() GetField(GetType(mainFrame), "instance") IsNot Nothing AndAlso mainFrame.getInstance.key_volDown IsNot Nothing)
+                StartStations = OnUI(Function() CType(GetField(mainFrame.getInstance, "comboBox1"), ComboBox).Items.Cast(Of String)().ToArray())
+                StartSelected = OnUI(Function() CType(GetField(mainFrame.getInstance, "comboBox1"), ComboBox).SelectedItem.ToString())
             End If
         End SyncLock
         Return mainFrame.getInstance
@@ -117,7 +122,7 @@ Public Module TestProgram
         For Each answer As Action(Of Form) In answers
             Dim dialog As Form = Nothing
             WaitFor(Function()
-                        dialog = OnUI(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso Not seen.Contains(f)))
+                        dialog = OnUI(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso Not seen.Contains(f) AndAlso Not TypeOf f Is tipForm))
                         Return dialog IsNot Nothing
                     End Function)
             seen.Add(dialog)
