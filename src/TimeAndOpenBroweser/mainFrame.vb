@@ -1042,12 +1042,14 @@ Namespace TimeAndOpenBroweser
         ''' <summary>
         ''' The stop flag is set before Abort so the worker cannot start another pass. isNeedToSave
         ''' is False after an import or a reset, so the restart does not overwrite the new registry
-        ''' values with this window's state.
+        ''' values with this window's state. The tray icon is taken away first, so closing from the
+        ''' tray leaves no icon behind (Mono's shutdown hangs on one).
         ''' </summary>
         Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
             Me.RequestStop()
             updateInfoThread.Abort()
             tipFormTimer.Dispose()
+            notifyIcon1.Visible = False
             toolMan.SendMSNMessage(False, "Music", "TimeRadio!!" + vbNullString)
             If isNeedToSave Then
                 Try
