@@ -5,50 +5,43 @@ Public Class ParserTests
         TestProgram.Frame()
     End Sub
 
+    ''' <summary>Serves the page (Nothing: none, so the request fails) and asks a new parser.</summary>
+    Private Function Read(Of T As {basicParser, New})(ByVal url As String, ByVal page As String, Optional ByVal encoding As String = "big5") As String()
+        Serve(url, page, encoding)
+        Return New T().updateInfo()
+    End Function
+
     <Fact>
     Public Sub KissRadioReadsTheNowPlayingSpan()
         Const url As String = "http://www.kiss.com.tw/"
-        Serve(url, "<p>現在播放<span>：<a href=""/artist"">五月天</a> - <a href=""/song"">倔強</a></span></p><p>即將播放<span>：x</span></p>")
-        Assert.Equal({"五月天", "倔強"}, New kissRadioParser().updateInfo())
-        Serve(url, "<p>即將播放<span>：x</span></p><p>現在播放<span>：y - z</span></p>")
-        Assert.Equal({"DJ Time", ""}, New kissRadioParser().updateInfo())
-        Serve(url, Nothing)
-        Assert.Equal({"歌曲資訊取得失敗", ""}, New kissRadioParser().updateInfo())
+        Assert.Equal({"五月天", "倔強"}, Read(Of kissRadioParser)(url, "<p>現在播放<span>：<a href=""/artist"">五月天</a> - <a href=""/song"">倔強</a></span></p><p>即將播放<span>：x</span></p>", "utf-8"))
+        Assert.Equal({"DJ Time", ""}, Read(Of kissRadioParser)(url, "<p>即將播放<span>：x</span></p><p>現在播放<span>：y - z</span></p>", "utf-8"))
+        Assert.Equal({"歌曲資訊取得失敗", ""}, Read(Of kissRadioParser)(url, Nothing))
     End Sub
 
     <Fact>
     Public Sub IcrtReadsTheMyDivLine()
         Const url As String = "http://www.icrt.com.tw/live/nowplaying.php"
-        Serve(url, "<div id=""myDiv"">" & vbLf & " Yellow - Coldplay </div><div>next</div>", "big5")
-        Assert.Equal({"Yellow - Coldplay", ""}, New ICRTparser().updateInfo())
-        Serve(url, "<div>nothing</div>", "big5")
-        Assert.Equal({"發生錯誤", "無法取得電台資訊!"}, New ICRTparser().updateInfo())
-        Serve(url, Nothing)
-        Assert.Equal({"連接中", ""}, New ICRTparser().updateInfo())
+        Assert.Equal({"Yellow - Coldplay", ""}, Read(Of ICRTparser)(url, "<div id=""myDiv"">" & vbLf & " Yellow - Coldplay </div><div>next</div>"))
+        Assert.Equal({"發生錯誤", "無法取得電台資訊!"}, Read(Of ICRTparser)(url, "<div>nothing</div>"))
+        Assert.Equal({"連接中", ""}, Read(Of ICRTparser)(url, Nothing))
     End Sub
 
     <Fact>
     Public Sub EClassicalReadsTheProgrammeBeforeTheHost()
         Const url As String = "http://www.e-classical.com.tw/prtasp/prtcalander/ProgSongList2.asp"
-        Serve(url, "<font>本時段節目:古典午茶</font><br>莫札特 主持人:小明", "big5")
-        Assert.Equal({"古典午茶", "莫札特"}, New e_classicaParser().updateInfo())
-        Serve(url, "<font>本時段節目:古典午茶 主持人:小明", "big5")
-        Assert.Equal({"發生錯誤", "無法取得電台資訊!"}, New e_classicaParser().updateInfo())
-        Serve(url, "<font>今日節目</font>", "big5")
-        Assert.Equal({"發生錯誤", "無法取得電台資訊!"}, New e_classicaParser().updateInfo())
-        Serve(url, Nothing)
-        Assert.Equal({"連接中", ""}, New e_classicaParser().updateInfo())
+        Assert.Equal({"古典午茶", "莫札特"}, Read(Of e_classicaParser)(url, "<font>本時段節目:古典午茶</font><br>莫札特 主持人:小明"))
+        Assert.Equal({"發生錯誤", "無法取得電台資訊!"}, Read(Of e_classicaParser)(url, "<font>本時段節目:古典午茶 主持人:小明"))
+        Assert.Equal({"發生錯誤", "無法取得電台資訊!"}, Read(Of e_classicaParser)(url, "<font>今日節目</font>"))
+        Assert.Equal({"連接中", ""}, Read(Of e_classicaParser)(url, Nothing))
     End Sub
 
     <Fact>
     Public Sub TsfJazzSplitsArtistAndTitle()
         Const url As String = "http://www.tsfjazz.com/getSongInformations.php"
-        Serve(url, "Miles Davis|So What|1959", "big5")
-        Assert.Equal({"Miles Davis", "So What"}, New tsfJazzParser().updateInfo())
-        Serve(url, "no song", "big5")
-        Assert.Equal({"發生錯誤", "無法取得電台資訊!"}, New tsfJazzParser().updateInfo())
-        Serve(url, Nothing)
-        Assert.Equal({"連接中", ""}, New tsfJazzParser().updateInfo())
+        Assert.Equal({"Miles Davis", "So What"}, Read(Of tsfJazzParser)(url, "Miles Davis|So What|1959"))
+        Assert.Equal({"發生錯誤", "無法取得電台資訊!"}, Read(Of tsfJazzParser)(url, "no song"))
+        Assert.Equal({"連接中", ""}, Read(Of tsfJazzParser)(url, Nothing))
     End Sub
 
     <Fact>

@@ -37,7 +37,8 @@ Public Class PlayTests
     Public Sub StationWithoutParserShowsPlayingAndGoesIntoHistory()
         StopPlaying()
         Click("playMenuBtn")
-        Choose("PTTRadio")
+        Dim sent As String = NativeOutput(Sub() Choose("PTTRadio"))
+        Assert.Contains("\0Music\01\0{0}\0Now On TimeRadio : PTTRadio\0\0\0\0", sent)
         Assert.Equal("http://cast.ptt.cc:8000/yes", Player().URL)
         Assert.Equal("播放中", Text("nowShow"))
         Assert.Equal({"PTTRadio", ""}, frame.getSongInfo())
@@ -55,7 +56,8 @@ Public Class PlayTests
             Choose("(可更新)KISSRADIO")
             Click("buttonControl")
             Assert.Equal("擷取歌曲資訊中", Text("nowShow"))
-            WaitFor(Function() Text("nowShow") = "周杰倫 - 晴天")
+            Dim sent As String = NativeOutput(Sub() WaitFor(Function() Text("nowShow") = "周杰倫 - 晴天"))
+            Assert.Contains("\0Music\01\0{0}\0TimeRadio: 周杰倫-晴天\0\0\0\0", sent)
             Assert.EndsWith(" 周杰倫-晴天", WebProgram.toolManager.getInstance.getHistoryPlay().Split({vbCrLf}, StringSplitOptions.None)(0))
             Assert.Equal("周杰倫-晴天", OnUI(Function() CType(GetField(frame, "notifyIcon1"), NotifyIcon).Text))
             WaitFor(Function() OnUI(Function() tip.Visible))
@@ -73,6 +75,16 @@ Public Class PlayTests
         Assert.False(OnUI(Function() CBool(GetField(frame, "songTip").Checked)))
         Click("songTip")
         Assert.True(OnUI(Function() CBool(GetField(frame, "songTip1").Checked)))
+    End Sub
+
+    <Fact>
+    Public Sub MessengerMenusStayInStepAndSwitchingOffSendsTheText()
+        Dim sent As String = NativeOutput(Sub() Click("msnShowMenu1"))
+        Assert.False(OnUI(Function() CBool(GetField(frame, "msnShowMenu").Checked)))
+        Assert.Contains("\0Music\00\0{0}\0TimeRadio!!\0\0\0\0", sent)
+        sent = NativeOutput(Sub() Click("msnShowMenu"))
+        Assert.True(OnUI(Function() CBool(GetField(frame, "msnShowMenu1").Checked)))
+        Assert.Equal("", sent)
     End Sub
 
     <Fact>

@@ -86,6 +86,38 @@ Public Module TestProgram
         Return IO.File.ReadAllText(Browsed).TrimEnd()
     End Function
 
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Function dup(ByVal fd As Integer) As Integer
+    End Function
+
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Function dup2(ByVal oldFd As Integer, ByVal newFd As Integer) As Integer
+    End Function
+
+    <Runtime.InteropServices.DllImport("libc", CharSet:=Runtime.InteropServices.CharSet.Ansi)>
+    Private Function open(ByVal path As String, ByVal flags As Integer, ByVal mode As Integer) As Integer
+    End Function
+
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Function close(ByVal fd As Integer) As Integer
+    End Function
+
+    ''' <summary>What native code, such as the Messenger stand-in, prints while the action runs.</summary>
+    Public Function NativeOutput(ByVal action As Action) As String
+        Dim file As String = IO.Path.Combine(Home, "stdout.txt")
+        Dim saved As Integer = dup(1)
+        Dim fd As Integer = open(file, &H241, &O644)
+        dup2(fd, 1)
+        close(fd)
+        Try
+            action()
+        Finally
+            dup2(saved, 1)
+            close(saved)
+        End Try
+        Return IO.File.ReadAllText(file)
+    End Function
+
     ''' <summary>Runs the action on the window's UI thread.</summary>
     Public Sub OnUI(ByVal action As Action)
         Frame().Invoke(action)
