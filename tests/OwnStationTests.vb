@@ -59,6 +59,11 @@ Public Class OwnStationTests
             Assert.Equal("http://b.test/live", frame.axWindowsMediaPlayer1.URL)
             Click("buttonControl")
         Finally
+            OnUI(Sub()
+                     Dim box As ComboBox = GetField(frame, "comboBox1")
+                     box.SelectedItem = "(可更新)KISSRADIO"
+                     CallPrivate(frame, "comboBox1_SelectionChangeCommitted", box, EventArgs.Empty)
+                 End Sub)
             toolMan.delManualRadio("甲台")
             toolMan.delManualRadio("乙台")
         End Try

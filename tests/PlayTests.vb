@@ -36,7 +36,9 @@ Public Class PlayTests
     <Fact>
     Public Sub StationWithoutParserShowsPlayingAndGoesIntoHistory()
         StopPlaying()
+        Choose("飛碟聯播網")
         Click("playMenuBtn")
+        Assert.Equal("mms://bcr.media.hinet.net/RA000072", Player().URL)
         Dim sent As String = NativeOutput(Sub() Choose("PTTRadio"))
         Assert.Contains("\0Music\01\0{0}\0Now On TimeRadio : PTTRadio\0\0\0\0", sent)
         Assert.Equal("http://cast.ptt.cc:8000/yes", Player().URL)
