@@ -56,9 +56,15 @@ Public Class PlayTests
         Dim tip As tipForm = tipForm.getInstance
         Try
             Choose("(可更新)KISSRADIO")
-            Click("buttonControl")
-            Assert.Equal("擷取歌曲資訊中", Text("nowShow"))
-            Dim sent As String = NativeOutput(Sub() WaitFor(Function() Text("nowShow") = "周杰倫 - 晴天"))
+            Dim fetching As String = Nothing
+            Dim sent As String = NativeOutput(Sub()
+                                                  fetching = OnUI(Function()
+                                                                      CallPrivate(GetField(frame, "buttonControl"), "OnClick", EventArgs.Empty)
+                                                                      Return CStr(GetField(frame, "nowShow").Text)
+                                                                  End Function)
+                                                  WaitFor(Function() Text("nowShow") = "周杰倫 - 晴天")
+                                              End Sub)
+            Assert.Equal("擷取歌曲資訊中", fetching)
             Assert.Contains("\0Music\01\0{0}\0TimeRadio: 周杰倫-晴天\0\0\0\0", sent)
             Assert.EndsWith(" 周杰倫-晴天", WebProgram.toolManager.getInstance.getHistoryPlay().Split({vbCrLf}, StringSplitOptions.None)(0))
             Assert.Equal("周杰倫-晴天", OnUI(Function() CType(GetField(frame, "notifyIcon1"), NotifyIcon).Text))

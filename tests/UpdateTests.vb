@@ -37,23 +37,37 @@ Public Class UpdateTests
         Assert.Contains("目前已經是最新版的囉!!!", messages(0))
     End Sub
 
+    ''' <summary>
+    ''' An answer for the station window and the count message, which open one right after the
+    ''' other: it keeps the window and reads the message.
+    ''' </summary>
+    Private Function KeepStations(ByVal stations As List(Of Form), ByVal messages As List(Of String)) As Action(Of Form)
+        Return Sub(f)
+                   If f.Text = "加入新電台" Then
+                       stations.Add(f)
+                   Else
+                       Reading(messages)(f)
+                   End If
+               End Sub
+    End Function
+
     <Fact>
     Public Sub NewerStationListAddsUntickedStationsAndOpensTheirWindow()
         toolMan.radioListVersion = "v1"
         toolMan.addManualRadio("已有電台", "http://old.test/", False)
         Serve(StationFile, "v2 已有電台 http://old.test/" & vbLf & "新電台甲 http://new.test/a 新電台乙 http://new.test/b", "big5")
         Dim messages As New List(Of String)
-        Dim stations As Form = Nothing
+        Dim stations As New List(Of Form)
         Try
-            WithDialog(Sub() Click("checkNewRadioFromWebsite"), Pressing("Yes"), Sub(f) stations = f, Reading(messages))
-            Assert.Equal("加入新電台", stations.Text)
+            WithDialog(Sub() Click("checkNewRadioFromWebsite"), Pressing("Yes"), KeepStations(stations, messages), KeepStations(stations, messages))
+            Assert.Single(stations)
             Assert.Contains("增加了2個新電台:" & vbLf & vbLf & "新電台甲" & vbLf & "新電台乙", messages(0))
             Assert.False(toolMan.getManualStr().Retrieve(0).isSelect)
             Assert.Equal("v2", toolMan.radioListVersion)
             WithDialog(Sub() Click("checkNewRadioFromWebsite"), Reading(messages))
             Assert.Contains("已經是最新的囉!!!", messages(1))
         Finally
-            OnUI(Sub() stations?.Close())
+            OnUI(Sub() stations.ForEach(Sub(f) f.Close()))
             For Each name As String In {"已有電台", "新電台甲", "新電台乙"}
                 toolMan.delManualRadio(name)
             Next
@@ -64,14 +78,14 @@ Public Class UpdateTests
     Public Sub StartCheckOpensTheStationWindowOnTheWindowsThread()
         toolMan.radioListVersion = "v1"
         Serve(StationFile, "v3 開機電台 http://boot.test/", "big5")
-        Dim stations As Form = Nothing
+        Dim stations As New List(Of Form)
         Try
             WithDialog(Sub() Threading.ThreadPool.QueueUserWorkItem(Sub() CallPrivate(frame, "checkRadioVersionTimer_Elapsed", Nothing, Nothing)),
-                       Pressing("Yes"), Sub(f) stations = f, Sub(box) box.Close())
-            Assert.False(OnUI(Function() stations.InvokeRequired))
+                       Pressing("Yes"), KeepStations(stations, New List(Of String)), KeepStations(stations, New List(Of String)))
+            Assert.False(OnUI(Function() stations.Single().InvokeRequired))
             Assert.True(toolMan.checkRadioIsExistInCheckBox("開機電台"))
         Finally
-            OnUI(Sub() stations?.Close())
+            OnUI(Sub() stations.ForEach(Sub(f) f.Close()))
             toolMan.delManualRadio("開機電台")
         End Try
     End Sub
