@@ -64,11 +64,11 @@ Public Module RegistryTools
         If Not IO.File.Exists(file) Then Return Fail("Cannot import " & file & ": the file does not exist.")
         Dim key As RegistryKey = Nothing
         Dim valueLine As New Regex("^""((?:[^""\\]|\\.)*)""=(.*)$")
-        For Each line As String In IO.File.ReadAllLines(file)
-            Dim m As Match = valueLine.Match(line.Trim())
-            If line.Trim().StartsWith("[") AndAlso line.Trim().EndsWith("]") Then
+        For Each line As String In IO.File.ReadAllLines(file).Select(Function(l) l.Trim())
+            Dim m As Match = valueLine.Match(line)
+            If line.StartsWith("[") AndAlso line.EndsWith("]") Then
                 If key IsNot Nothing Then key.Close()
-                key = OpenKey(line.Trim().Trim("["c, "]"c), True)
+                key = OpenKey(line.Trim("["c, "]"c), True)
             ElseIf m.Success AndAlso key IsNot Nothing Then
                 Dim name As String = Unescape(m.Groups(1).Value)
                 Dim data As String = m.Groups(2).Value

@@ -74,7 +74,7 @@ Public Class HotkeyTests
                                                      shown.Add(CStr(GetField(keys, "volUptextBox").Text))
                                                      CallPrivate(GetField(keys, "pausetextBox"), "OnKeyDown", New KeyEventArgs(Windows.Forms.Keys.F5))
                                                      shown.Add(CStr(GetField(keys, "pausetextBox").Text))
-                                                     CallPrivate(GetField(keys, "submitButton"), "OnClick", EventArgs.Empty)
+                                                     Click("submitButton", keys)
                                                  End Sub)
             Assert.Equal({"Ctrl+F8", "Ctrl+Alt+P", "Alt+F5"}, shown.ToArray())
             Assert.Equal(Windows.Forms.Keys.P, toolMan.actionVolUp.key)
@@ -83,7 +83,7 @@ Public Class HotkeyTests
             Assert.True(toolMan.actionPause.Alt)
             Assert.Equal(Windows.Forms.Keys.P, CType(GetField(frame.key_volUp, "combination"), Keys) And Windows.Forms.Keys.KeyCode)
         Finally
-            WithDialog(Sub() Click("DefineKey"), Sub(keys) CallPrivate(GetField(keys, "defaultButton"), "OnClick", EventArgs.Empty))
+            WithDialog(Sub() Click("DefineKey"), Sub(keys) Click("defaultButton", keys))
         End Try
         Assert.Equal(Windows.Forms.Keys.F8, toolMan.actionVolUp.key)
         Assert.False(toolMan.actionPause.Alt)

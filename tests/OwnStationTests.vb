@@ -5,10 +5,6 @@ Public Class OwnStationTests
     Private ReadOnly frame As mainFrame = TestProgram.Frame()
     Private ReadOnly toolMan As toolManager = toolManager.getInstance
 
-    Private Function Press(ByVal stations As Form, ByVal button As String) As Action
-        Return Sub() CallPrivate(GetField(stations, button), "OnClick", EventArgs.Empty)
-    End Function
-
     Private Function List(ByVal stations As Form) As CheckedListBox
         Return CType(GetField(stations, "checkedListBox1"), CheckedListBox)
     End Function
@@ -22,13 +18,13 @@ Public Class OwnStationTests
         Click("addNewRadio")
         Dim stations As Form = Window("加入新電台")
         Try
-            WithDialog(Press(stations, "manualButton"), Typing("手動電台"), Typing("http://manual.test/live"))
+            WithDialog(Sub() Click("manualButton", stations), Typing("手動電台"), Typing("http://manual.test/live"))
             Assert.Equal("手動電台", OnUI(Function() List(stations).Items(0).ToString()))
             Assert.True(OnUI(Function() List(stations).GetItemChecked(0)))
             Dim messages As New List(Of String)
-            WithDialog(Press(stations, "manualButton"), Typing("手動電台"), Typing("http://other.test/"), Reading(messages))
+            WithDialog(Sub() Click("manualButton", stations), Typing("手動電台"), Typing("http://other.test/"), Reading(messages))
             Assert.Contains("清單中已有相同的電台名稱", messages(0))
-            WithDialog(Press(stations, "manualButton"), Typing(""))
+            WithDialog(Sub() Click("manualButton", stations), Typing(""))
             Assert.Equal(1, OnUI(Function() List(stations).Items.Count))
             OnUI(Sub() CallPrivate(List(stations), "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 40, 5, 0)))
             Assert.Equal("http://manual.test/live", OnUI(Function() CType(GetField(stations, "toolTip1"), ToolTip).GetToolTip(List(stations))))
@@ -46,24 +42,16 @@ Public Class OwnStationTests
         Dim stations As Form = Window("加入新電台")
         OnUI(Sub() List(stations).SetItemChecked(List(stations).Items.IndexOf("乙台"), True))
         Assert.True(toolMan.getManualStr().Retrieve(0).isSelect)
-        OnUI(Press(stations, "submitButton"))
+        Click("submitButton", stations)
         Try
             Assert.Contains("乙台", StationBox())
             Assert.DoesNotContain("甲台", StationBox())
-            OnUI(Sub()
-                     Dim box As ComboBox = GetField(frame, "comboBox1")
-                     box.SelectedItem = "乙台"
-                     CallPrivate(frame, "comboBox1_SelectionChangeCommitted", box, EventArgs.Empty)
-                     CallPrivate(frame, "openRadio")
-                 End Sub)
+            Choose("乙台")
+            OnUI(Sub() CallPrivate(frame, "openRadio"))
             Assert.Equal("http://b.test/live", frame.axWindowsMediaPlayer1.URL)
             Click("buttonControl")
         Finally
-            OnUI(Sub()
-                     Dim box As ComboBox = GetField(frame, "comboBox1")
-                     box.SelectedItem = "(可更新)KISSRADIO"
-                     CallPrivate(frame, "comboBox1_SelectionChangeCommitted", box, EventArgs.Empty)
-                 End Sub)
+            Choose("(可更新)KISSRADIO")
             toolMan.delManualRadio("甲台")
             toolMan.delManualRadio("乙台")
         End Try
@@ -78,7 +66,7 @@ Public Class OwnStationTests
         Dim stations As Form = Window("加入新電台")
         Try
             OnUI(Sub() List(stations).SelectedItem = "刪除台")
-            OnUI(Press(stations, "deleteButton"))
+            Click("deleteButton", stations)
             Assert.False(toolMan.checkRadioIsExistInCheckBox("刪除台"))
             Assert.DoesNotContain("刪除台", OnUI(Function() List(stations).Items.Cast(Of String)().ToArray()))
             Assert.DoesNotContain("刪除台", StationBox())
@@ -95,7 +83,7 @@ Public Class OwnStationTests
         Dim stations As Form = Window("加入新電台")
         Dim messages As New List(Of String)
         Try
-            WithDialog(Press(stations, "fromWEBButton"), Reading(messages))
+            WithDialog(Sub() Click("fromWEBButton", stations), Reading(messages))
             Assert.Contains("增加了1個新電台", messages(0))
             Assert.Contains("網路台", OnUI(Function() List(stations).Items.Cast(Of String)().ToArray()))
         Finally

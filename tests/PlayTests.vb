@@ -7,14 +7,6 @@ Public Class PlayTests
         Return frame.axWindowsMediaPlayer1
     End Function
 
-    Private Sub Choose(ByVal station As String)
-        OnUI(Sub()
-                 Dim box As ComboBox = GetField(frame, "comboBox1")
-                 box.SelectedItem = station
-                 CallPrivate(frame, "comboBox1_SelectionChangeCommitted", box, EventArgs.Empty)
-             End Sub)
-    End Sub
-
     Private Sub StopPlaying()
         If OnUI(Function() CBool(GetField(frame, "isPlayMode"))) Then Click("buttonControl")
     End Sub
@@ -59,7 +51,7 @@ Public Class PlayTests
             Dim fetching As String = Nothing
             Dim sent As String = NativeOutput(Sub()
                                                   fetching = OnUI(Function()
-                                                                      CallPrivate(GetField(frame, "buttonControl"), "OnClick", EventArgs.Empty)
+                                                                      Click("buttonControl")
                                                                       Return CStr(GetField(frame, "nowShow").Text)
                                                                   End Function)
                                                   WaitFor(Function() Text("nowShow") = "周杰倫 - 晴天")

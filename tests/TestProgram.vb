@@ -127,9 +127,18 @@ Public Module TestProgram
         Return DirectCast(Frame().Invoke(f), T)
     End Function
 
-    ''' <summary>Clicks the main window's control or menu item of that field name.</summary>
-    Public Sub Click(ByVal name As String)
-        OnUI(Sub() CallPrivate(GetField(Frame(), name), "OnClick", EventArgs.Empty))
+    ''' <summary>Clicks the control or menu item of that field name, in the main window or the one given.</summary>
+    Public Sub Click(ByVal name As String, Optional ByVal window As Form = Nothing)
+        OnUI(Sub() CallPrivate(GetField(If(window, Frame()), name), "OnClick", EventArgs.Empty))
+    End Sub
+
+    ''' <summary>Chooses the station in the station box as a user's pick does.</summary>
+    Public Sub Choose(ByVal station As String)
+        OnUI(Sub()
+                 Dim box As ComboBox = GetField(Frame(), "comboBox1")
+                 box.SelectedItem = station
+                 CallPrivate(Frame(), "comboBox1_SelectionChangeCommitted", box, EventArgs.Empty)
+             End Sub)
     End Sub
 
     Public Function Text(ByVal name As String) As String

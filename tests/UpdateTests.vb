@@ -19,7 +19,7 @@ Public Class UpdateTests
             Dim folder As String = IO.Path.Combine(Home, "download")
             IO.Directory.CreateDirectory(folder)
             OnUI(Sub() GetField(download, "folderBrowserDialog1").SelectedPath = folder)
-            WithDialog(Sub() CallPrivate(GetField(download, "downloadButton"), "OnClick", EventArgs.Empty), Pressing("OK"))
+            WithDialog(Sub() Click("downloadButton", download), Pressing("OK"))
             WaitFor(Function() OnUI(Function() CStr(GetField(download, "downloadText").Text)) = "下載完成!!")
             Assert.Equal(100, OnUI(Function() CInt(GetField(download, "DownloadProgressBar").Value)))
             Assert.True(OnUI(Function() CBool(GetField(download, "openNewVersionButton").Visible)))

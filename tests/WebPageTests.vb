@@ -32,12 +32,9 @@ Public Class WebPageTests
     Public Sub NoSongGivesAMessageAndNoPage(ByVal station As String, ByVal artist As String, ByVal title As String, ByVal menu As String)
         NowPlaying(station, artist, title)
         IO.File.Delete(Browsed)
-        Dim message As String = Nothing
-        WithDialog(Sub() Click(menu), Sub(box)
-                                          message = MessageOf(box)
-                                          box.Close()
-                                      End Sub)
-        Assert.Contains("尚未接收到歌曲清單，或者此電台不支援更新歌名之功能!", message)
+        Dim messages As New List(Of String)
+        WithDialog(Sub() Click(menu), Reading(messages))
+        Assert.Contains("尚未接收到歌曲清單，或者此電台不支援更新歌名之功能!", messages(0))
         Threading.Thread.Sleep(500)
         Assert.False(IO.File.Exists(Browsed))
     End Sub
@@ -55,17 +52,14 @@ Public Class WebPageTests
         Assert.Equal("http://timeradio.example/fans", BrowserUrl(Sub() Click("addFansClub")))
         Click("offerMenuItem")
         Dim offer As Form = OnUI(Function() Application.OpenForms.Cast(Of Form)().First(Function(f) f.Text = "捐助"))
-        Assert.StartsWith("https://www.paypal.com/cgi-bin/webscr?cmd=_donations", BrowserUrl(Sub() OnUI(Sub() CallPrivate(GetField(offer, "donatePictureBox"), "OnClick", EventArgs.Empty))))
+        Assert.StartsWith("https://www.paypal.com/cgi-bin/webscr?cmd=_donations", BrowserUrl(Sub() Click("donatePictureBox", offer)))
         OnUI(Sub() offer.Close())
     End Sub
 
     <Fact>
     Public Sub UpdateInfoShowsTheChangeList()
-        Dim message As String = Nothing
-        WithDialog(Sub() Click("更新資訊ToolStripMenuItem"), Sub(box)
-                                                               message = MessageOf(box)
-                                                               box.Close()
-                                                           End Sub)
-        Assert.Contains("v5.8 修正KissRadio無法正確取得歌名的問題V2", message)
+        Dim messages As New List(Of String)
+        WithDialog(Sub() Click("更新資訊ToolStripMenuItem"), Reading(messages))
+        Assert.Contains("v5.8 修正KissRadio無法正確取得歌名的問題V2", messages(0))
     End Sub
 End Class

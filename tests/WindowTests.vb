@@ -62,7 +62,7 @@ Public Class WindowTests
         Try
             Assert.Equal(toolMan.getHistoryPlay(), OnUI(Function() CStr(GetField(history, "historyTextBox").Text)))
             toolMan.setHistoryPlay("歌106")
-            OnUI(Sub() CallPrivate(GetField(history, "updateButton"), "OnClick", EventArgs.Empty))
+            Click("updateButton", history)
             Assert.StartsWith(Date.Now.ToLongTimeString().Substring(0, 2), OnUI(Function() CStr(GetField(history, "historyTextBox").Text)))
             Assert.Contains(" 歌106" & vbCrLf, OnUI(Function() CStr(GetField(history, "historyTextBox").Text)).Split({vbLf}, StringSplitOptions.None)(0) & vbLf)
         Finally
