@@ -8,19 +8,20 @@ Public Class WindowTests
         Return CType(GetField(frame, "notifyIcon1"), NotifyIcon)
     End Function
 
-    ''' <summary>
-    ''' Minimising needs a window manager, which Xvfb lacks; the window goes into the tray here as
-    ''' the minimise/restore hotkey sends it.
-    ''' </summary>
+    ''' <summary>Minimises as Esc in the station box does, which sends the window into the tray.</summary>
+    Private Sub Minimise()
+        OnUI(Sub() CallPrivate(GetField(frame, "comboBox1"), "OnKeyPress", New KeyPressEventArgs(ChrW(27))))
+        WaitFor(Function() OnUI(Function() TrayIcon().Visible))
+    End Sub
+
     <Fact>
     Public Sub TrayRestoresByDoubleClickAndMenu()
-        OnUI(Sub() CallPrivate(frame, "key_minOrmax_Pressed", Nothing, Nothing))
+        Minimise()
         Assert.False(OnUI(Function() frame.Visible))
-        Assert.True(OnUI(Function() TrayIcon().Visible))
         OnUI(Sub() CallPrivate(TrayIcon(), "OnDoubleClick", EventArgs.Empty))
         Assert.True(OnUI(Function() frame.Visible))
         Assert.False(OnUI(Function() TrayIcon().Visible))
-        OnUI(Sub() CallPrivate(frame, "key_minOrmax_Pressed", Nothing, Nothing))
+        Minimise()
         Click("resumeWindow")
         Assert.True(OnUI(Function() frame.Visible))
         Assert.False(OnUI(Function() TrayIcon().Visible))

@@ -761,7 +761,9 @@ Namespace TimeAndOpenBroweser
 
         Private Sub Form1_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
-            If WindowState = FormWindowState.Minimized AndAlso Me.isMinToSys.Checked Then
+            ' Showing the window from the tray raises this while it still reads as minimized; it
+            ' is already in the tray then, and must not be hidden again.
+            If WindowState = FormWindowState.Minimized AndAlso Me.isMinToSys.Checked AndAlso Not notifyIcon1.Visible Then
                 Me.Hide()
                 Me.notifyIcon1.Visible = True
 
