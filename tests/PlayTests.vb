@@ -28,8 +28,11 @@ Public Class PlayTests
     <Fact>
     Public Sub StationWithoutParserShowsPlayingAndGoesIntoHistory()
         StopPlaying()
-        Choose("飛碟聯播網")
-        Click("playMenuBtn")
+        OnUI(Sub()
+                 Dim box As ComboBox = GetField(frame, "comboBox1")
+                 box.SelectedItem = "飛碟聯播網"
+                 CallPrivate(box, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+             End Sub)
         Assert.Equal("mms://bcr.media.hinet.net/RA000072", Player().URL)
         Dim sent As String = NativeOutput(Sub() Choose("PTTRadio"))
         Assert.Contains("\0Music\01\0{0}\0Now On TimeRadio : PTTRadio\0\0\0\0", sent)

@@ -574,6 +574,7 @@ Namespace TimeAndOpenBroweser
 
             showBallonMsg("開始播放", 1)
 
+            nowSelectRadio = comboBox1.SelectedItem.ToString()
             nowPlayingRadio = nowSelectRadio
             toolMan.setNowPlayingRadio(nowPlayingRadio)
 
