@@ -90,17 +90,34 @@ Public Class PlayTests
         Assert.Equal("", sent)
     End Sub
 
+    ''' <summary>One wheel notch up, as Mono sends it to the focused control.</summary>
+    Private Sub WheelOn(ByVal target As Control)
+        OnUI(Sub() CallPrivate(target, "WndProc", Message.Create(target.Handle, &H20A, New IntPtr(120 << 16), IntPtr.Zero)))
+    End Sub
+
+    ''' <summary>The control Mono gives the keys and the wheel to.</summary>
+    Private Function Focused() As Control
+        Dim xplatUI As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Return OnUI(Function() Control.FromHandle(CType(xplatUI.GetMethod("GetFocus", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(Nothing, Nothing), IntPtr)))
+    End Function
+
     <Fact>
     Public Sub VolumeFollowsTrackBarWheelAndMute()
         OnUI(Sub() CType(GetField(frame, "trackBarVolume"), TrackBar).Value = 40)
         Assert.Equal(40, Player().settings.volume)
         OnUI(Sub() CallPrivate(frame, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 10, 10, 120)))
         Assert.Equal(41, Player().settings.volume)
+        WheelOn(GetField(frame, "trackBarVolume"))
+        Assert.Equal(42, Player().settings.volume)
+        Click("buttonControl")
+        WheelOn(Focused())
+        Assert.Equal(43, Player().settings.volume)
+        Click("buttonControl")
         Click("mutePictureBox")
         Assert.Equal(0, Player().settings.volume)
         Assert.True(OnUI(Function() CBool(GetField(frame, "menuMute").Checked)))
         Click("menuMute")
-        Assert.Equal(41, Player().settings.volume)
+        Assert.Equal(43, Player().settings.volume)
         Assert.False(OnUI(Function() CBool(GetField(frame, "menuMute").Checked)))
     End Sub
 End Class

@@ -208,6 +208,7 @@ Partial Class mainFrame
         Me.toolTip1.SetToolTip(Me.trackBarVolume, "滾動滾輪可直接調整音量喔!")
         Me.trackBarVolume.Value = 30
         AddHandler Me.trackBarVolume.ValueChanged, AddressOf Me.trackBarVolume_ValueChanged
+        AddHandler Me.trackBarVolume.MouseWheel, AddressOf Me.Wheel
         '
         'extendPictureButton
         '

@@ -561,6 +561,8 @@ Namespace TimeAndOpenBroweser
         Private Sub showBallonMsg(ByVal str As String, ByVal time As Integer)
             notifyIcon1.BalloonTipText = str
             notifyIcon1.ShowBalloonTip(time)
+            ' Mono's balloon window takes the focus, and with it the keys and the mouse wheel.
+            Me.Focus()
 
 
         End Sub
