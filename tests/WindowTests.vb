@@ -29,7 +29,9 @@ Public Class WindowTests
 
     <Fact>
     Public Sub ColoursChangeAndRestore()
+        Click("restoreBackColor")
         Click("changeTitleColor")
+        Assert.Equal(Color.WhiteSmoke, OnUI(Function() frame.BackColor))
         Click("changeBackColor1")
         Click("restoreBackColor")
         Assert.Equal(Color.WhiteSmoke, OnUI(Function() frame.BackColor))

@@ -1500,16 +1500,16 @@ Namespace TimeAndOpenBroweser
         End Sub
 
         ''' <summary>
-        ''' This changes the form background, which is saved as "backColor". changeBackColor1_Click
-        ''' changes the menu strip, which is saved as "titleColor".
+        ''' This changes the menu strip, which is saved as "titleColor". changeBackColor1_Click
+        ''' changes the form background, which is saved as "backColor".
         ''' </summary>
         Private Sub changeTitleColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-            Me.BackColor = toolMan.getRandomColor()
+            Me.menuStrip1.BackColor = toolMan.getRandomColor()
         End Sub
 
         Private Sub changeBackColor1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-            Me.menuStrip1.BackColor = toolMan.getRandomColor()
+            Me.BackColor = toolMan.getRandomColor()
         End Sub
 
         Private Sub restoreTitleColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
