@@ -79,8 +79,8 @@ Public Class HotkeyTests
             Assert.Equal({"Ctrl+F8", "Ctrl+Alt+P", "Alt+F5"}, shown.ToArray())
             Assert.Equal(Windows.Forms.Keys.P, toolMan.actionVolUp.key)
             Assert.True(toolMan.actionVolUp.Ctrl AndAlso toolMan.actionVolUp.Alt)
-            Assert.Equal(Windows.Forms.Keys.F10, toolMan.actionPause.key)
-            Assert.True(toolMan.actionPause.Alt)
+            Assert.Equal(Windows.Forms.Keys.F5, toolMan.actionPause.key)
+            Assert.True(toolMan.actionPause.Alt AndAlso Not toolMan.actionPause.Ctrl)
             Assert.Equal(Windows.Forms.Keys.P, CType(GetField(frame.key_volUp, "combination"), Keys) And Windows.Forms.Keys.KeyCode)
         Finally
             WithDialog(Sub() Click("DefineKey"), Sub(keys) Click("defaultButton", keys))

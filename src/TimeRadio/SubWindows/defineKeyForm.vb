@@ -54,70 +54,70 @@ Public Class defineKeyForm
 
 	End Function
 	''' <summary>
-	''' The six key-box handlers below follow the same pattern. With no modifier held, only Alt is
-	''' forced on, matching the "Alt+" shown by showKeys.
+	''' The six key-box handlers below follow the same pattern. The pressed key and Ctrl are
+	''' stored; with no modifier held, Alt is forced on, matching the "Alt+" shown by showKeys.
 	''' </summary>
 	Private Sub volDowntextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 		volDowntextBox.Text = showKeys(e)
+		toolMan.actionVolDown.key = e.KeyCode
+		toolMan.actionVolDown.Ctrl = e.Control
 		If e.Control = False AndAlso e.Alt = False Then
 			toolMan.actionVolDown.Alt = True
 		Else
-			toolMan.actionVolDown.key = e.KeyCode
-			toolMan.actionVolDown.Ctrl = e.Control
 			toolMan.actionVolDown.Alt = e.Alt
 		End If
 
 	End Sub
 	Private Sub volUptextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 		volUptextBox.Text = showKeys(e)
+		toolMan.actionVolUp.key = e.KeyCode
+		toolMan.actionVolUp.Ctrl = e.Control
 		If e.Control = False AndAlso e.Alt = False Then
 			toolMan.actionVolUp.Alt = True
 		Else
-			toolMan.actionVolUp.key = e.KeyCode
-			toolMan.actionVolUp.Ctrl = e.Control
 			toolMan.actionVolUp.Alt = e.Alt
 		End If
 	End Sub
 	Private Sub playtextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 		playtextBox.Text = showKeys(e)
+		toolMan.actionPlay.key = e.KeyCode
+		toolMan.actionPlay.Ctrl = e.Control
 		If e.Control = False AndAlso e.Alt = False Then
 			toolMan.actionPlay.Alt = True
 		Else
-			toolMan.actionPlay.key = e.KeyCode
-			toolMan.actionPlay.Ctrl = e.Control
 			toolMan.actionPlay.Alt = e.Alt
 		End If
 	End Sub
 
 	Private Sub pausetextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 		pausetextBox.Text = showKeys(e)
+		toolMan.actionPause.key = e.KeyCode
+		toolMan.actionPause.Ctrl = e.Control
 		If e.Control = False AndAlso e.Alt = False Then
 			toolMan.actionPause.Alt = True
 		Else
-			toolMan.actionPause.key = e.KeyCode
-			toolMan.actionPause.Ctrl = e.Control
 			toolMan.actionPause.Alt = e.Alt
 		End If
 	End Sub
 
 	Private Sub showTiptextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 		showTiptextBox.Text = showKeys(e)
+		toolMan.actionShowTip.key = e.KeyCode
+		toolMan.actionShowTip.Ctrl = e.Control
 		If e.Control = False AndAlso e.Alt = False Then
 			toolMan.actionShowTip.Alt = True
 		Else
-			toolMan.actionShowTip.key = e.KeyCode
-			toolMan.actionShowTip.Ctrl = e.Control
 			toolMan.actionShowTip.Alt = e.Alt
 		End If
 	End Sub
 
 	Private Sub minMaxtextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 		minMaxtextBox.Text = showKeys(e)
+		toolMan.actionMinMax.key = e.KeyCode
+		toolMan.actionMinMax.Ctrl = e.Control
 		If e.Control = False AndAlso e.Alt = False Then
 			toolMan.actionMinMax.Alt = True
 		Else
-			toolMan.actionMinMax.key = e.KeyCode
-			toolMan.actionMinMax.Ctrl = e.Control
 			toolMan.actionMinMax.Alt = e.Alt
 		End If
 	End Sub
