@@ -22,6 +22,7 @@ Public Class StartTests
         Click(menu)
         Dim opened As Form = OnUI(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text = title AndAlso f.Visible))
         Assert.NotNull(opened)
+        Assert.DoesNotContain("讀取TimeRadio設定檔", String.Concat(OnUI(Function() opened.Controls.Cast(Of Control)().Select(Function(c) c.Text).ToArray())))
         OnUI(Sub() opened.Close())
     End Sub
 End Class

@@ -26,9 +26,9 @@ Partial Class HowToImportSetting
         Me.label1.Name = "label1"
         Me.label1.Size = New System.Drawing.Size(360, 110)
         Me.label1.TabIndex = 0
-        Me.label1.Text = "1. 檔案 > 匯出TimeRadio設定檔: 將目前的設定寫成一個 .reg 檔。" & vbLf & vbLf & _
-            "2. 把這個 .reg 檔的副檔名改成 .tr，帶到另一台電腦。" & vbLf & vbLf & _
-            "3. 檔案 > 讀取TimeRadio設定檔: 選擇該 .tr 檔，設定讀入後 TimeRadio 會自動重新啟動。"
+        Me.label1.Text = "1. 檔案 > 匯出TimeRadio設定檔: 將目前儲存的設定寫成一個 .reg 檔。" & vbLf & vbLf & _
+            "2. 把這個 .reg 檔帶到另一台電腦，先關閉 TimeRadio。" & vbLf & vbLf & _
+            "3. 用登錄編輯程式開啟該 .reg 檔以匯入設定 (在 Windows 上: 按兩下該檔)，再啟動 TimeRadio。"
         '
         'HowToImportSetting
         '
