@@ -43,6 +43,10 @@ Public Module TestProgram
                 ui.SetApartmentState(ApartmentState.STA)
                 ui.Start()
                 WaitFor(Function() GetField(GetType(mainFrame), "instance") IsNot Nothing AndAlso mainFrame.getInstance.key_volDown IsNot Nothing)
+                ' The start's one-shot update checks ask the web stand-in shortly after the window
+                ' opens; they are left to end before a test serves the files they read.
+                WaitFor(Function() Not CType(GetField(mainFrame.getInstance, "checkVersionTimer"), Timers.Timer).Enabled AndAlso Not CType(GetField(mainFrame.getInstance, "checkRadioVersionTimer"), Timers.Timer).Enabled)
+                Thread.Sleep(2000)
                 StartStations = OnUI(Function() CType(GetField(mainFrame.getInstance, "comboBox1"), ComboBox).Items.Cast(Of String)().ToArray())
                 StartSelected = OnUI(Function() CType(GetField(mainFrame.getInstance, "comboBox1"), ComboBox).SelectedItem.ToString())
             End If

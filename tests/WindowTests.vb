@@ -8,7 +8,10 @@ Public Class WindowTests
         Return CType(GetField(frame, "notifyIcon1"), NotifyIcon)
     End Function
 
-    ''' <summary>Minimises as Esc in the station box does, which sends the window into the tray.</summary>
+    ''' <summary>
+    ''' Minimises as Esc in the station box does, which sends the window into the tray. The window
+    ''' manager restores a window after Show returns, so a test waits for it before minimising.
+    ''' </summary>
     Private Sub Minimise()
         OnUI(Sub() CallPrivate(GetField(frame, "comboBox1"), "OnKeyPress", New KeyPressEventArgs(ChrW(27))))
         WaitFor(Function() OnUI(Function() TrayIcon().Visible))
@@ -21,10 +24,12 @@ Public Class WindowTests
         OnUI(Sub() CallPrivate(TrayIcon(), "OnDoubleClick", EventArgs.Empty))
         Assert.True(OnUI(Function() frame.Visible))
         Assert.False(OnUI(Function() TrayIcon().Visible))
+        WaitFor(Function() OnUI(Function() frame.WindowState = FormWindowState.Normal))
         Minimise()
         Click("resumeWindow")
         Assert.True(OnUI(Function() frame.Visible))
         Assert.False(OnUI(Function() TrayIcon().Visible))
+        WaitFor(Function() OnUI(Function() frame.WindowState = FormWindowState.Normal))
     End Sub
 
     <Fact>
