@@ -1,7 +1,7 @@
 ' Stand-in for the web sites the program names (station pages, lyrics site, update site), which
 ' these machines cannot reach. It answers proxy-style requests (GET http://HOST/PATH) on 127.0.0.1
-' with the file HOST/PATH under the folder it is given (index.html for a folder), 404 when there
-' is none. The program is pointed at it by the http_proxy setting.
+' with the file HOST/PATH under the folder it is given (index.html for a folder), 404 with no
+' body when there is none. The program is pointed at it by the http_proxy setting.
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
@@ -53,7 +53,9 @@ Public Class WebServer
                 If IO.File.Exists(file) Then body = IO.File.ReadAllBytes(file)
             End If
             Dim status As String = If(body Is Nothing, "404 Not Found", "200 OK")
-            If body Is Nothing Then body = Encoding.ASCII.GetBytes(status)
+            ' A 404 has no body: its response is complete as soon as its head is read, so the
+            ' program's connection to this proxy is free again even where the response is left open.
+            If body Is Nothing Then body = New Byte() {}
             Dim head As Byte() = Encoding.ASCII.GetBytes("HTTP/1.1 " & status & vbCrLf & "Content-Length: " & body.Length.ToString() & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
             stream.Write(head, 0, head.Length)
             stream.Write(body, 0, body.Length)
