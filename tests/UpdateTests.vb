@@ -10,7 +10,6 @@ Public Class UpdateTests
     <Fact>
     Public Sub NewerVersionOpensTheDownloadWindowWhichDownloadsIt()
         Serve(VersionFile, "TimeRadio V5.9" & vbLf & "http://timeradio.example/files/setup.exe" & vbLf & "修正播放問題" & vbLf & "新增電台", "big5")
-        Serve("http://timeradio.example/files/setup.exe", New String("x"c, 300000))
         Click("checkNewVerison")
         Dim download As Form = Window("TimeRadio 新版本發行了!!!")
         Try
@@ -19,6 +18,11 @@ Public Class UpdateTests
             Dim folder As String = IO.Path.Combine(Home, "download")
             IO.Directory.CreateDirectory(folder)
             OnUI(Sub() GetField(download, "folderBrowserDialog1").SelectedPath = folder)
+            WithDialog(Sub() Click("downloadButton", download), Pressing("OK"))
+            WaitFor(Function() OnUI(Function() CStr(GetField(download, "downloadText").Text)) = "下載失敗!!")
+            Assert.False(OnUI(Function() CBool(GetField(download, "openNewVersionButton").Visible)))
+            Assert.True(OnUI(Function() CBool(GetField(download, "downloadButton").Enabled)))
+            Serve("http://timeradio.example/files/setup.exe", New String("x"c, 300000))
             WithDialog(Sub() Click("downloadButton", download), Pressing("OK"))
             WaitFor(Function() OnUI(Function() CStr(GetField(download, "downloadText").Text)) = "下載完成!!")
             Assert.Equal(100, OnUI(Function() CInt(GetField(download, "DownloadProgressBar").Value)))

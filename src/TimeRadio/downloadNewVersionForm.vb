@@ -30,6 +30,11 @@ Public Class downloadNewVersionForm
     End Sub
 
     Private Sub webClient_DownloadFileCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs)
+        If e.Error IsNot Nothing OrElse e.Cancelled Then
+            downloadText.Text = "下載失敗!!"
+            downloadButton.Enabled = True
+            Return
+        End If
         downloadText.Text = "下載完成!!"
         openNewVersionButton.Visible = True
     End Sub
