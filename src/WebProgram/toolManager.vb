@@ -652,10 +652,12 @@ Class toolManager
         End If
     End Sub
 
-    Public Shared Function VarPtr(ByVal e As Object) As IntPtr
-        Dim GC As GCHandle = GCHandle.Alloc(e, GCHandleType.Pinned)
+    ''' <summary>
+    ''' The object stays pinned until the caller frees GC, after the pointer has been used.
+    ''' </summary>
+    Public Shared Function VarPtr(ByVal e As Object, ByRef GC As GCHandle) As IntPtr
+        GC = GCHandle.Alloc(e, GCHandleType.Pinned)
         Dim GCp As IntPtr = GC.AddrOfPinnedObject
-        GC.Free()
         Return GCp
     End Function
 
@@ -691,12 +693,15 @@ Class toolManager
             Exit Sub
         End If
 
+        Dim strPin As GCHandle, dataPin As GCHandle
         data.dwData = New IntPtr(1351) '0x547
-        data.lpData = VarPtr(MSNStr) '資料須先轉成WS 且使用CStr就不需再乘以2了，因為VB會插入0x00這個字元數據
+        data.lpData = VarPtr(MSNStr, strPin) '資料須先轉成WS 且使用CStr就不需再乘以2了，因為VB會插入0x00這個字元數據
         data.cbData = MSNStr.Length * 2
         If handle.ToInt32 > 0 Then
-            SendMessage(handle, WM_COPYDATA, IntPtr.Zero, VarPtr(data))
+            SendMessage(handle, WM_COPYDATA, IntPtr.Zero, VarPtr(data, dataPin))
+            dataPin.Free()
         End If
+        strPin.Free()
     End Sub
 #End Region
 
@@ -816,7 +821,7 @@ Class toolManager
 
 #Region "DeleteSelf"
     Public Sub DeleteSelf()
-        Dim ThisPath As String = Application.StartupPath
+        Dim ThisPath As String = Application.ExecutablePath
         Dim str As String = "@echo off" + Environment.NewLine + ":dele" + Environment.NewLine + "del """ + ThisPath + """" +
                             Environment.NewLine + "if Exist """ + ThisPath + """ GOTO dele" + Environment.NewLine + "del %0"
         Dim Bat As String = Path.GetRandomFileName + ".bat"
@@ -853,7 +858,7 @@ Class toolManager
             If isAutoRun Then
                 rk.SetValue(name, AppPath)
             Else
-                rk.SetValue(name, False)
+                rk.DeleteValue(name, False)
             End If
         Catch
         Finally
