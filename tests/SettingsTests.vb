@@ -92,6 +92,12 @@ Public Class SettingsTests
         SetLook(Color.WhiteSmoke, Color.WhiteSmoke, 30)
     End Sub
 
+    ''' <summary>The file names a file dialog lists.</summary>
+    Private Function ListedFiles(ByVal c As Control) As IEnumerable(Of String)
+        If TypeOf c Is ListView Then Return CType(c, ListView).Items.Cast(Of ListViewItem)().Select(Function(i) i.Text)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(child) ListedFiles(child))
+    End Function
+
     <Fact>
     Public Sub ExportWritesARegFileThatImportReadsBack()
         SetLook(Color.Orange, Color.WhiteSmoke, 44)
@@ -105,6 +111,17 @@ Public Class SettingsTests
                                                         End Sub, Reading(messages))
         Assert.Contains("設定檔匯出完畢!", messages(0))
         Assert.Contains("""volValue""=dword:0000002c", IO.File.ReadAllText(file))
+        Dim listed As New List(Of String)
+        OnUI(Sub() GetField(frame, "openFileDialog1").InitialDirectory = Home)
+        WithDialog(Sub() Click("ImportSettingContext"), Sub(dialog)
+                                                            Dim until As Date = Date.Now.AddSeconds(10)
+                                                            Do Until listed.Contains("export.reg") OrElse Date.Now > until
+                                                                Application.DoEvents()
+                                                                listed = ListedFiles(dialog).ToList()
+                                                            Loop
+                                                            Press(dialog, "Cancel")
+                                                        End Sub)
+        Assert.Contains("export.reg", listed)
         SetLook(Color.WhiteSmoke, Color.WhiteSmoke, 30)
         Save()
         IO.File.Copy(file, IO.Path.ChangeExtension(file, ".tr"), True)
@@ -124,7 +141,7 @@ Public Class SettingsTests
         End Using
         Click("autoRun")
         Using run As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
-            Assert.Equal("False", run.GetValue(name))
+            Assert.Null(run.GetValue(name))
         End Using
     End Sub
 End Class

@@ -520,6 +520,7 @@ Namespace TimeAndOpenBroweser
                     buttonFinalCountDown.Text = "停止"
                 Else
                     MessageBox.Show("輸入的時間已經過囉!", "貼心提醒", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Return
 
                 End If
 
@@ -748,7 +749,7 @@ Namespace TimeAndOpenBroweser
             Dim radioList As Hashtable
             radioList = toolMan.getRadioList()
 
-            Return radioList(s).ToString()
+            Return radioList(s).ToString().Trim()
 
         End Function
 
@@ -1613,7 +1614,7 @@ Namespace TimeAndOpenBroweser
         ''' values.
         ''' </summary>
         Private Sub ImportSettingContext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-            openFileDialog1.Filter = "TimeRadioSetting (*.tr) | *.tr"
+            openFileDialog1.Filter = "TimeRadioSetting (*.reg;*.tr) | *.reg;*.tr"
             openFileDialog1.FileName = ""
 
             If openFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
