@@ -26,7 +26,7 @@ Namespace WebProgram
 			temp.Next = Head
 			Head = temp
 			size += 1
-			Return size - 1
+			Return 0
 		End Function 'Adds the given item to the front of the List
 		''' <summary>
 		''' 抓出該位置物件

@@ -54,15 +54,16 @@ Class kissRadioParser : Inherits basicParser
 				' The +2 also removes the two characters of the quote and bracket. Example: anchor
 				' at 3 and quote-bracket at 20 removes 19 characters, 3 through 21.
 				removeLength = indexEnd - indexFirst + 2
-				' When neither tag is found, -1 - -1 + 2 gives 2, so nothing is removed.
-				If removeLength > 2 Then
+				' When neither tag is found, -1 - -1 + 2 gives 2, so nothing is removed; without an
+				' anchor nothing is removed either.
+				If indexFirst <> -1 AndAlso removeLength > 2 Then
 					releasedInfo = releasedInfo.Remove(indexFirst, removeLength)
 				End If
 
 				indexFirst = releasedInfo.IndexOf("<a href")
 				indexEnd = releasedInfo.IndexOf(""">") + 2
 				removeLength = indexEnd - indexFirst
-				If removeLength > 2 Then
+				If indexFirst <> -1 AndAlso removeLength > 2 Then
 					releasedInfo = releasedInfo.Remove(indexFirst, removeLength)
 				End If
 
