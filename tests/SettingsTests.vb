@@ -114,12 +114,15 @@ Public Class SettingsTests
         Dim listed As New List(Of String)
         OnUI(Sub() GetField(frame, "openFileDialog1").InitialDirectory = Home)
         WithDialog(Sub() Click("ImportSettingContext"), Sub(dialog)
-                                                            Dim until As Date = Date.Now.AddSeconds(10)
-                                                            Do Until listed.Contains("export.reg") OrElse Date.Now > until
-                                                                Application.DoEvents()
-                                                                listed = ListedFiles(dialog).ToList()
-                                                            Loop
-                                                            Press(dialog, "Cancel")
+                                                            Try
+                                                                WaitFor(Function()
+                                                                            Application.DoEvents()
+                                                                            listed = ListedFiles(dialog).ToList()
+                                                                            Return listed.Contains("export.reg")
+                                                                        End Function, 10)
+                                                            Finally
+                                                                Press(dialog, "Cancel")
+                                                            End Try
                                                         End Sub)
         Assert.Contains("export.reg", listed)
         SetLook(Color.WhiteSmoke, Color.WhiteSmoke, 30)
