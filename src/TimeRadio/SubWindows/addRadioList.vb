@@ -1,4 +1,4 @@
-Imports TimeRadio.WebProgram
+Imports WebProgram
 Namespace TimeRadio.SubWindows
 Public Class addRadioList
     Private tmp As manualStr
