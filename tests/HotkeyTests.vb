@@ -99,11 +99,11 @@ Public Class HotkeyTests
     <Fact>
     Public Sub HotkeyBytesRoundTrip()
         Dim one As New toolManager.hotKeyStruct With {.key = Windows.Forms.Keys.F11, .Ctrl = True, .Alt = False}
-        Assert.Equal({CByte(&H7A), 0, 0, 0, 1, 0}, toolMan.xamStructToBytes(one))
-        Assert.Equal(one, toolMan.xamBytesToStruct(toolMan.xamStructToBytes(one)))
+        Assert.Equal({CByte(&H7A), 0, 0, 0, 1, 0}, toolMan.StructToBytes(one))
+        Assert.Equal(one, toolMan.BytesToStruct(toolMan.StructToBytes(one)))
         Dim many As toolManager.hotKeyStruct() = {one, New toolManager.hotKeyStruct With {.key = Windows.Forms.Keys.A, .Alt = True}}
-        Assert.Equal(many, toolMan.xamBytesToStruct(toolMan.xamStructToBytes(many, 2), 2))
-        Assert.Throws(Of ArgumentException)(Function() toolMan.xamBytesToStruct(New Byte(4) {}))
-        Assert.Throws(Of ArgumentException)(Function() toolMan.xamBytesToStruct(New Byte(6) {}, 2))
+        Assert.Equal(many, toolMan.BytesToStruct(toolMan.StructToBytes(many, 2), 2))
+        Assert.Throws(Of ArgumentException)(Function() toolMan.BytesToStruct(New Byte(4) {}))
+        Assert.Throws(Of ArgumentException)(Function() toolMan.BytesToStruct(New Byte(6) {}, 2))
     End Sub
 End Class

@@ -166,12 +166,12 @@ Namespace TimeAndOpenBroweser
                 toolMan.CreateReg("titleColor", Me.menuStrip1.BackColor.ToArgb())
                 toolMan.CreateReg("lastPlay", nowSelectRadio)
 
-                toolMan.CreateReg("hotKeyVolDown", toolMan.xamStructToBytes(toolMan.actionVolDown))
-                toolMan.CreateReg("hotKeyVolUp", toolMan.xamStructToBytes(toolMan.actionVolUp))
-                toolMan.CreateReg("hotKeyPlay", toolMan.xamStructToBytes(toolMan.actionPlay))
-                toolMan.CreateReg("hotKeyPause", toolMan.xamStructToBytes(toolMan.actionPause))
-                toolMan.CreateReg("hotKeyShowTip", toolMan.xamStructToBytes(toolMan.actionShowTip))
-                toolMan.CreateReg("hotKeyMinMax", toolMan.xamStructToBytes(toolMan.actionMinMax))
+                toolMan.CreateReg("hotKeyVolDown", toolMan.StructToBytes(toolMan.actionVolDown))
+                toolMan.CreateReg("hotKeyVolUp", toolMan.StructToBytes(toolMan.actionVolUp))
+                toolMan.CreateReg("hotKeyPlay", toolMan.StructToBytes(toolMan.actionPlay))
+                toolMan.CreateReg("hotKeyPause", toolMan.StructToBytes(toolMan.actionPause))
+                toolMan.CreateReg("hotKeyShowTip", toolMan.StructToBytes(toolMan.actionShowTip))
+                toolMan.CreateReg("hotKeyMinMax", toolMan.StructToBytes(toolMan.actionMinMax))
                 toolMan.CreateReg("tipFormStyle", isBalloon)
                 toolMan.CreateReg("volValue", axWindowsMediaPlayer1.settings.volume)
                 toolMan.CreateReg("autoRun", Me.autoRun.Checked)
@@ -222,12 +222,12 @@ Namespace TimeAndOpenBroweser
                         nowSelectRadio = "(可更新)KISSRADIO"
                         comboBox1.SelectedIndex = comboBox1.Items.IndexOf(nowSelectRadio)
                     End If
-                    toolMan.actionVolDown = toolMan.xamBytesToStruct(toolMan.ReadRegRBA("hotKeyVolDown"))
-                    toolMan.actionVolUp = toolMan.xamBytesToStruct(toolMan.ReadRegRBA("hotKeyVolUp"))
-                    toolMan.actionPlay = toolMan.xamBytesToStruct(toolMan.ReadRegRBA("hotKeyPlay"))
-                    toolMan.actionPause = toolMan.xamBytesToStruct(toolMan.ReadRegRBA("hotKeyPause"))
-                    toolMan.actionShowTip = toolMan.xamBytesToStruct(toolMan.ReadRegRBA("hotKeyShowTip"))
-                    toolMan.actionMinMax = toolMan.xamBytesToStruct(toolMan.ReadRegRBA("hotKeyMinMax"))
+                    toolMan.actionVolDown = toolMan.BytesToStruct(toolMan.ReadRegRBA("hotKeyVolDown"))
+                    toolMan.actionVolUp = toolMan.BytesToStruct(toolMan.ReadRegRBA("hotKeyVolUp"))
+                    toolMan.actionPlay = toolMan.BytesToStruct(toolMan.ReadRegRBA("hotKeyPlay"))
+                    toolMan.actionPause = toolMan.BytesToStruct(toolMan.ReadRegRBA("hotKeyPause"))
+                    toolMan.actionShowTip = toolMan.BytesToStruct(toolMan.ReadRegRBA("hotKeyShowTip"))
+                    toolMan.actionMinMax = toolMan.BytesToStruct(toolMan.ReadRegRBA("hotKeyMinMax"))
                     isBalloon = IIf(toolMan.ReadReg("tipFormStyle") = "True", True, False)
 
                     ' TrackBar.Value throws when outside 0..100. The catch below then skips every

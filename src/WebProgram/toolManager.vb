@@ -771,7 +771,7 @@ Class toolManager
     'key (4 bytes) + Ctrl (1 byte) + Alt (1 byte), Pack:=1
     Private Const hotKeyStructSize As Integer = 6
 
-    Public Function xamStructToBytes(ByVal s As hotKeyStruct) As Byte()
+    Public Function StructToBytes(ByVal s As hotKeyStruct) As Byte()
         Dim arr As Byte() = New Byte(hotKeyStructSize - 1) {}
         BitConverter.GetBytes(CInt(s.key)).CopyTo(arr, 0)
         arr(4) = If(s.Ctrl, CByte(1), CByte(0))
@@ -779,7 +779,7 @@ Class toolManager
         Return arr
     End Function
 
-    Public Function xamBytesToStruct(ByVal arr As Byte()) As hotKeyStruct
+    Public Function BytesToStruct(ByVal arr As Byte()) As hotKeyStruct
         If arr.Length < hotKeyStructSize Then
             Throw New ArgumentException()
         End If
@@ -793,7 +793,7 @@ Class toolManager
         Return s
     End Function
 
-    Public Function xamStructToBytes(ByVal s As hotKeyStruct(), ByVal tSize As Integer) As Byte()
+    Public Function StructToBytes(ByVal s As hotKeyStruct(), ByVal tSize As Integer) As Byte()
         Dim arr As Byte() = New Byte(hotKeyStructSize * tSize - 1) {}
         For index As Integer = 0 To tSize - 1 Step 1
             Dim offset As Integer = index * hotKeyStructSize
@@ -804,7 +804,7 @@ Class toolManager
         Return arr
     End Function
 
-    Public Function xamBytesToStruct(ByVal arr As Byte(), ByVal tSize As Integer) As hotKeyStruct()
+    Public Function BytesToStruct(ByVal arr As Byte(), ByVal tSize As Integer) As hotKeyStruct()
         If arr.Length < hotKeyStructSize * tSize Then
             Throw New ArgumentException()
         End If
