@@ -484,7 +484,7 @@ Partial Class mainFrame
         Me.buttonFinalCountDown.TabIndex = 12
         Me.buttonFinalCountDown.Text = "開始倒數"
         Me.buttonFinalCountDown.UseVisualStyleBackColor = True
-        AddHandler Me.buttonFinalCountDown.Click, AddressOf Me.buttonStart_Click
+        AddHandler Me.buttonFinalCountDown.Click, AddressOf Me.buttonFinalCountDown_Click
         '
         'comboBox1
         '

@@ -499,7 +499,7 @@ Namespace TimeAndOpenBroweser
         ''' means counting. Integer.Parse throws on non-numeric fields, and the Date constructor
         ''' throws on an impossible date.
         ''' </summary>
-        Private Sub buttonStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub buttonFinalCountDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
             If buttonFinalCountDown.Text = "開始倒數" Then
 
@@ -550,7 +550,7 @@ Namespace TimeAndOpenBroweser
         Private updateInfoThread As Thread
 
         ''' <summary>
-        ''' Set by buttonStart_Click and read on every countdown tick.
+        ''' Set by buttonFinalCountDown_Click and read on every countdown tick.
         ''' </summary>
         Private EndTime As System.DateTime
         Private textUrl As String
