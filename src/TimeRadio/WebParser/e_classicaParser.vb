@@ -6,7 +6,7 @@ Namespace TimeRadio.WebParser
 	Class e_classicaParser
 		Inherits basicParser
 		Public Overrides Function updateInfo() As String()
-			Dim cantConnection As Boolean = True
+			Dim connected As Boolean = True
 			Dim Url As String = "http://www.e-classical.com.tw/prtasp/prtcalander/ProgSongList2.asp"
 			Dim Html As String = ""
 
@@ -22,11 +22,11 @@ Namespace TimeRadio.WebParser
 				sr.Close()
 
 			Catch
-				cantConnection = False
+				connected = False
 			End Try
-			' cantConnection stays True only when the page was fully read. It turns False when any
+			' connected stays True only when the page was fully read. It turns False when any
 			' request or read step throws.
-			If cantConnection Then
+			If connected Then
 				If (Html.Contains("本時段節目")) Then
 					Try
 						' Keep the text from the program marker on. Splitting on the host marker

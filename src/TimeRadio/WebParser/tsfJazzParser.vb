@@ -6,7 +6,7 @@ Namespace TimeRadio.WebParser
 Class tsfJazzParser
     Inherits basicParser
     Public Overrides Function updateInfo() As String()
-        Dim cantConnection As Boolean = True
+        Dim connected As Boolean = True
         Dim Url As String = "http://www.tsfjazz.com/getSongInformations.php"
         Dim Html As String = ""
 
@@ -23,10 +23,10 @@ Class tsfJazzParser
             resp.Close()
             sr.Close()
         Catch
-            cantConnection = False
+            connected = False
         End Try
 
-        If cantConnection Then
+        If connected Then
             If Html.Contains("|") Then
                 ' A single "|" already gives two parts, so stmp(1) exists. Parts after the second
                 ' are ignored.
