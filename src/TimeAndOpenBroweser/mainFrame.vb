@@ -852,11 +852,11 @@ Namespace TimeAndOpenBroweser
         End Sub
 
         Private Sub comboBox1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-            ' Enter plays. Esc (27) minimizes, and Form1_SizeChanged may then hide the window to
+            ' Enter plays. Esc minimizes, and Form1_SizeChanged may then hide the window to
             ' the tray.
             If e.KeyChar = CChar(ChrW(Keys.Return)) Then
                 openRadio()
-            ElseIf e.KeyChar = CChar(ChrW(27)) Then
+            ElseIf e.KeyChar = CChar(ChrW(Keys.Escape)) Then
                 WindowState = FormWindowState.Minimized
 
             End If
