@@ -21,10 +21,8 @@ Namespace WebProgram
 		''' The new item becomes Head, so earlier items move one position back.
 		''' </summary>
 		Public Function Add(ByVal NewItem As manualRadio) As Integer
-			Dim temp As New manualRadio
-			temp = NewItem
-			temp.Next = Head
-			Head = temp
+			NewItem.Next = Head
+			Head = NewItem
 			size += 1
 			Return 0
 		End Function 'Adds the given item to the front of the List
@@ -53,9 +51,7 @@ Namespace WebProgram
 				Return False
 			End If
 
-			Dim temp As manualRadio = Head
-
-			Head = temp.Next
+			Head = Head.Next
 			size -= 1
 			Return True
 		End Function

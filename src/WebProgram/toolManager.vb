@@ -144,10 +144,8 @@ Class toolManager
         '注意權限問題，最好以管理員身份運行該程序，不然可能導致失敗
         Dim EPath As String = """" + SavePath + """"
         Dim REGpath As String = """" + RegKey + """"
-        Dim p As New Process
+        Dim p As Process = Nothing
         Try
-            p.StartInfo.FileName = "regedit.exe"
-            p.StartInfo.UseShellExecute = False
             p = Process.Start("regedit.exe", "/e " & EPath & " " & REGpath)
             If (p IsNot Nothing) Then
                 p.WaitForExit()
@@ -552,8 +550,7 @@ Class toolManager
         Return str
     End Function
     Public Sub setHistoryPlay(ByVal s As String)
-        Dim now As New DateTime()
-        now = DateTime.Now
+        Dim now As DateTime = DateTime.Now
         If s.Contains(vbNullChar) Then
             s = s.Replace(vbNullChar, "")
         End If
@@ -583,8 +580,7 @@ Class toolManager
 
     Public Function checkRadioVersion(ByRef words As String()) As Boolean
         Dim showData As Boolean = True
-        Dim uri As String = ""
-        uri = "http://timeradio.example/TimeRadioCheck/radioVersion.txt"
+        Dim uri As String = "http://timeradio.example/TimeRadioCheck/radioVersion.txt"
         Dim resultHtml As String = ""
         Try
             Dim request As Net.HttpWebRequest = Net.WebRequest.Create(uri)
@@ -601,7 +597,7 @@ Class toolManager
         End Try
         If showData Then
             Dim splitWords As String() = New String(2) {" ", vbLf, vbCr}
-            words = resultHtml.ToString().Split(splitWords, StringSplitOptions.RemoveEmptyEntries)
+            words = resultHtml.Split(splitWords, StringSplitOptions.RemoveEmptyEntries)
             If _radioListVersion <> words(0) Then
                 Return False
             End If
@@ -615,8 +611,7 @@ Class toolManager
     ''' <remarks></remarks>
     Public Function checkNewVersion(ByVal version As String) As Boolean
         Dim showData As Boolean = True
-        Dim uri As String = ""
-        uri = "http://timeradio.example/TimeRadioCheck/version.txt"
+        Dim uri As String = "http://timeradio.example/TimeRadioCheck/version.txt"
         Dim resultHtml As String = ""
         Try
             Dim request As Net.HttpWebRequest = Net.WebRequest.Create(uri)
@@ -685,10 +680,7 @@ Class toolManager
         Dim MSNStr As String = "\0" & category & "\0" & If(enable, "1", "0") & "\0{0}\0" & message & "\0\0\0\0" & vbNullChar
 
 
-        Dim Zero_N As Integer = 0
-        Dim handle As New IntPtr(Zero_N)
-
-        handle = FindWindowEx(IntPtr.Zero, handle, "MsnMsgrUIManager", Nothing)
+        Dim handle As IntPtr = FindWindowEx(IntPtr.Zero, IntPtr.Zero, "MsnMsgrUIManager", Nothing)
         If handle.ToInt32 <= 0 Then
             Exit Sub
         End If

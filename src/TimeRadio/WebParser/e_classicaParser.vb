@@ -35,8 +35,7 @@ Namespace TimeRadio.WebParser
 						Dim sp As String() = {"主持"}
 						Dim stmp As String() = tarInfo.Split(sp, StringSplitOptions.RemoveEmptyEntries)
 
-						Dim stmp2 As String = ""
-						stmp2 = stmp(0).Replace("本時段節目:", "")
+						Dim stmp2 As String = stmp(0).Replace("本時段節目:", "")
 						stmp2 = stmp2.Replace("</font><br>", " ")
 
 						' Fields are separated by spaces. Fewer than two tokens throws here and
