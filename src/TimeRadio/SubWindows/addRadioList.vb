@@ -112,7 +112,7 @@ Public Class addRadioList
         If checkedListBox1.SelectedItems.Count > 0 Then
             ' Only the first selected item is removed. It is removed by its text from toolManager,
             ' then from the list box.
-            Dim tmp As String = CType(checkedListBox1.GetItemText(checkedListBox1.SelectedItem), String)
+            Dim tmp As String = checkedListBox1.GetItemText(checkedListBox1.SelectedItem)
             toolMan.delManualRadio(tmp)
             checkedListBox1.Items.Remove(checkedListBox1.SelectedItem)
         End If

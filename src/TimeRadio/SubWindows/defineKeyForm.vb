@@ -22,7 +22,7 @@ Public Class defineKeyForm
 		If hks.Alt = True Then
 			haveHotKey = haveHotKey & "Alt+"
 		End If
-		haveHotKey = haveHotKey & CType(hks.key, System.Windows.Forms.Keys).ToString
+		haveHotKey = haveHotKey & hks.key.ToString
 		Return haveHotKey
 	End Function
 
@@ -43,7 +43,7 @@ Public Class defineKeyForm
 		If e.KeyCode <> System.Windows.Forms.Keys.Menu _
 		AndAlso e.KeyCode <> System.Windows.Forms.Keys.ControlKey Then
 			'顯示所按下的按鈕
-			haveHotKey = haveHotKey & CType(e.KeyCode, System.Windows.Forms.Keys).ToString
+			haveHotKey = haveHotKey & e.KeyCode.ToString
 		End If
 		If haveHotKey.Contains("Ctrl") OrElse haveHotKey.Contains("Alt") Then
 			Return haveHotKey
