@@ -58,12 +58,13 @@ Public Class PlayTests
                                                                       Return CStr(GetField(frame, "nowShow").Text)
                                                                   End Function)
                                                   WaitFor(Function() Text("nowShow") = "周杰倫 - 晴天")
+                                                  ' The worker sends the Messenger text after the label and before the tip.
+                                                  WaitFor(Function() OnUI(Function() tip.Visible))
                                               End Sub)
             Assert.Equal("擷取歌曲資訊中", fetching)
             Assert.Contains("\0Music\01\0{0}\0TimeRadio: 周杰倫-晴天\0\0\0\0", sent)
             Assert.EndsWith(" 周杰倫-晴天", WebProgram.toolManager.getInstance.getHistoryPlay().Split({vbCrLf}, StringSplitOptions.None)(0))
             Assert.Equal("周杰倫-晴天", OnUI(Function() CType(GetField(frame, "notifyIcon1"), NotifyIcon).Text))
-            WaitFor(Function() OnUI(Function() tip.Visible))
             Assert.Contains("周杰倫 晴天", OnUI(Function() CStr(GetField(tip, "tipLabel").Text)))
             WaitFor(Function() Not OnUI(Function() tip.Visible), 10)
         Finally
